@@ -1,0 +1,3 @@
+Friend Class F_Main
+    Inherits BaseForm
+End Class

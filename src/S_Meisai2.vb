@@ -1,0 +1,3 @@
+Friend Class S_Meisai2
+    Inherits BaseForm
+End Class

@@ -1,0 +1,3 @@
+Friend Class S_view1
+    Inherits BaseForm
+End Class

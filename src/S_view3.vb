@@ -1,0 +1,3 @@
+Friend Class S_view3
+    Inherits BaseForm
+End Class

@@ -44,18 +44,19 @@ Namespace Microsoft.Reporting.WinForms
             Dim report As XElement = XDocument.Load(LocalReport.ReportPath.Replace("\", "/")).Root
             Dim ns As XNamespace = report.Name.Namespace
             Dim page As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .FlowDirection = FlowDirection.TopDown, .WrapContents = False, .AutoScroll = True}
+            Controls.Add(page)
             For Each dataSet As XElement In report.Descendants(ns + "DataSet")
                 Dim name As String = dataSet.Attribute("Name").Value
                 Dim source As ReportDataSource = LocalReport.DataSources.Find(Function(d) d.Name = name)
                 If source Is Nothing Then Continue For
                 Dim fields() As String = dataSet.Descendants(ns + "DataField").Select(Function(f) f.Value).ToArray()
                 Dim grid As New DataGridView With {.Name = name, .ReadOnly = True, .AllowUserToAddRows = False, .RowHeadersVisible = False,
-                    .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells, .Width = Math.Max(ClientSize.Width - 30, 300)}
+                    .Width = Math.Max(ClientSize.Width - 30, 300)}
                 grid.DataSource = New DataView(CType(source.Value, DataTable)).ToTable(False, fields)
-                grid.Height = grid.ColumnHeadersHeight + (grid.RowCount + 1) * grid.RowTemplate.Height
                 page.Controls.Add(grid)
+                grid.AutoResizeColumns()
+                grid.Height = grid.ColumnHeadersHeight + (grid.RowCount + 1) * grid.RowTemplate.Height
             Next
-            Controls.Add(page)
         End Sub
     End Class
 

@@ -48,10 +48,35 @@ Friend Module Ui
         Return values
     End Function
 
-    ''' <summary>Calls a form's private event handler as a click would.</summary>
-    Public Sub Click(ByVal form As Form, ByVal button As String)
-        CType(form.GetType().GetField(button, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.FlattenHierarchy).GetValue(form), Button).PerformClick()
+    ''' <summary>Clicks a button while a dialog of the given type shows: the dialog is handed to check, then closed.</summary>
+    Public Sub ClickToDialog(ByVal button As Button, ByVal dialogType As Type, ByVal check As Action(Of Form))
+        Dim seen As Boolean = False
+        Using timer As New System.Windows.Forms.Timer With {.Interval = 50}
+            AddHandler timer.Tick,
+                Sub()
+                    For Each f As Form In Application.OpenForms
+                        If f.GetType() Is dialogType AndAlso f.Visible AndAlso Not seen Then
+                            seen = True
+                            Try
+                                check(f)
+                            Finally
+                                f.Close()
+                            End Try
+                            Return
+                        End If
+                    Next
+                End Sub
+            timer.Start()
+            button.PerformClick()
+        End Using
+        Assert.True(seen, dialogType.Name & " was not shown")
     End Sub
+
+    ''' <summary>The rows of a report preview's data set, each row's cells joined with "|".</summary>
+    Public Function ReportRows(ByVal viewer As Control, ByVal dataSet As String) As List(Of String)
+        Dim grid As DataGridView = CType(viewer.Controls.Find(dataSet, True)(0), DataGridView)
+        Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.FormattedValue)))).ToList()
+    End Function
 End Module
 
 ''' <summary>

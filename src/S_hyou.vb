@@ -751,6 +751,9 @@ Friend Class S_hyou
             s = Nothing
             CType(gvList.Columns(2), DataGridViewComboBoxColumn).DataSource = items2
             CType(gvList.Columns(3), DataGridViewComboBoxColumn).DataSource = items3
+            ' Mono's column DataSource reaches only the cells made after it: the new row's cells get the lists too.
+            CType(gvList.Item(2, 0), DataGridViewComboBoxCell).DataSource = items2
+            CType(gvList.Item(3, 0), DataGridViewComboBoxCell).DataSource = items3
 
             'データグリッドビューの内容行に内容を設定
             s = DB.OpenRecordset(myTable)
@@ -957,6 +960,11 @@ Friend Class S_hyou
 
         CType(g.Columns(2), DataGridViewComboBoxColumn).DataSource = items2
         CType(g.Columns(3), DataGridViewComboBoxColumn).DataSource = items3
+        ' Mono's column DataSource reaches only the cells made after it: the rows there get the lists too.
+        For Each grow As DataGridViewRow In g.Rows
+            CType(grow.Cells(2), DataGridViewComboBoxCell).DataSource = items2
+            CType(grow.Cells(3), DataGridViewComboBoxCell).DataSource = items3
+        Next grow
 
         ' Each recorded row gets its own combo cells, built from copies of the column lists plus
         ' that row's own entry, so the row keeps its purchaser while the column shows only the

@@ -27,8 +27,11 @@ Friend Module Ui
                 End Try
             End Sub)
         t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
         t.Start()
-        t.Join()
+        If Not t.Join(60000) Then
+            Throw New TimeoutException("the test's UI thread is still busy; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name & " " & f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f))))
+        End If
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
@@ -76,6 +79,54 @@ Friend Module Ui
     Public Function ReportRows(ByVal viewer As Control, ByVal dataSet As String) As List(Of String)
         Dim grid As DataGridView = CType(viewer.Controls.Find(dataSet, True)(0), DataGridView)
         Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.FormattedValue)))).ToList()
+    End Function
+
+    ''' <summary>Types into a grid cell as a user would: the cell is edited, then left for the given one, so that it is validated.</summary>
+    Public Sub TypeCell(ByVal grid As DataGridView, ByVal col As Integer, ByVal row As Integer, ByVal text As String, Optional ByVal nextCol As Integer = 0)
+        grid.CurrentCell = grid.Item(col, row)
+        grid.BeginEdit(True)
+        If TypeOf grid.EditingControl Is ComboBox Then
+            CType(grid.EditingControl, ComboBox).SelectedItem = text
+        Else
+            grid.EditingControl.Text = text
+        End If
+        Try
+            grid.CurrentCell = grid.Item(nextCol, row)
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
+
+    ''' <summary>Offices and purchasers to work with.</summary>
+    Public Sub SampleData()
+        Sql("INSERT INTO t_登録番号一覧 VALUES ('12-3456-78', 1, '東西石油', '東西系列', '北港', '東京都千代田区1')")
+        Sql("INSERT INTO t_購入者一覧 VALUES (1, '山田太郎', 'ヤマダ', '焼津市1', '054-1', '焼津漁協'), (2, '鈴木花子', 'スズキ', '焼津市2', '054-2', ''), (3, '佐藤次郎', 'サトウ', '焼津市3', '054-3', '')")
+    End Sub
+
+    ''' <summary>Goes from the main menu through S_Menu and S_List to a new sheet of that month.</summary>
+    Public Function NewSheet(ByVal year As String, ByVal month As String) As S_hyou
+        MainMenu.DefInstance.Show()
+        MainMenu.DefInstance._Cmd_2.PerformClick()
+        S_Menu.DefInstance.CmbTouroku.SelectedIndex = 0
+        S_Menu.DefInstance.txtInputer.Text = "田中"
+        S_Menu.DefInstance.CmdNext.PerformClick()
+        S_List.DefInstance.txtYear.Text = year
+        S_List.DefInstance.txtMonth.Text = month
+        Using answers As New MsgBoxAnswers(MsgBoxResult.Yes)
+            S_List.DefInstance.CmdNew.PerformClick()
+        End Using
+        Return S_hyou.DefInstance
+    End Function
+
+    ''' <summary>Enters one row of a sheet: day, purchaser No and quantity.</summary>
+    Public Sub EnterRow(ByVal sheet As S_hyou, ByVal row As Integer, ByVal day As String, ByVal no As String, ByVal quantity As String)
+        TypeCell(sheet.gvList, 1, row, day, 1)
+        TypeCell(sheet.gvList, 2, row, no, 1)
+        TypeCell(sheet.gvList, 7, row, quantity, 1)
+    End Sub
+
+    ''' <summary>The sheet grid's data rows, as "day|No|name|quantity".</summary>
+    Public Function SheetRows(ByVal grid As DataGridView) As List(Of String)
+        Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join("|", {r.Cells(1).Value, r.Cells(2).Value, GetName(CStr(r.Cells(3).Value)), r.Cells(7).Value})).ToList()
     End Function
 End Module
 

@@ -199,6 +199,9 @@ Partial Friend Class S_Meisai
             'コンボボックスのデータ設定
             DirectCast(.Columns.Item(2), DataGridViewComboBoxColumn).DataSource = SEQ_list
             DirectCast(.Columns.Item(3), DataGridViewComboBoxColumn).DataSource = name_list
+            ' Mono's column DataSource reaches only the cells made after it: the new row's cells get the lists too.
+            DirectCast(.Item(2, 0), DataGridViewComboBoxCell).DataSource = SEQ_list
+            DirectCast(.Item(3, 0), DataGridViewComboBoxCell).DataSource = name_list
 
             ' Rows are loaded only when the summary row already names a detail table in column 9.
             If Not IsDBNull(adtHyou.gvList.Item(9, CShort(myR)).Value) AndAlso adtHyou.gvList.Item(9, CShort(myR)).Value <> "" Then
@@ -821,11 +824,11 @@ Partial Friend Class S_Meisai
                 '購入総括表の日付から元年判定⇒登録年月の取得&登録年月の前年との比較で元年判定を実施
 
                 gengoRs = DB.OpenRecordset("SELECT TOP 1 * FROM(t_元号) WHERE 年月 <= #" & _
-                    gyomuHi.ToString(CStr(CDate(VB.Strings.Mid(Me.lblDate.Text, 7, 4) & "/" & VB.Strings.Mid(Me.lblDate.Text, 12, 2) & "/1"))) & _
+                    gyomuHi.ToString(CStr(CDate(StrConv(VB.Strings.Mid(Me.lblDate.Text, 7, 4) & "/" & VB.Strings.Mid(Me.lblDate.Text, 12, 2), VbStrConv.Narrow) & "/1"))) & _
                     "# ORDER BY 年月 DESC;")
 
                 '元年判定文字作成
-                nendo = CStr(CInt((VB.Strings.Mid(Me.lblDate.Text, 7, 4))) - CInt(VB.Strings.Mid(CStr(gengoRs.Fields("年月").Value), 1, 4)) + 1)
+                nendo = CStr(CInt(StrConv(VB.Strings.Mid(Me.lblDate.Text, 7, 4), VbStrConv.Narrow)) - CInt(VB.Strings.Mid(CStr(gengoRs.Fields("年月").Value), 1, 4)) + 1)
                 ' Era year is the summary year minus the start year of the latest t_元号 row on or
                 ' before the first day of the summary month, plus 1. For example, an era row dated
                 ' 2019 and a summary year of 2021 give "3". A result of "1" is printed as 元
@@ -1275,6 +1278,11 @@ Partial Friend Class S_Meisai
             'コンボボックスのデータ変更(ComboItem用)
             DirectCast(.Columns.Item(2), DataGridViewComboBoxColumn).DataSource = SEQ_list
             DirectCast(.Columns.Item(3), DataGridViewComboBoxColumn).DataSource = name_list
+            ' Mono's column DataSource reaches only the cells made after it: the rows there get the lists too.
+            For Each row As DataGridViewRow In .Rows
+                DirectCast(row.Cells(2), DataGridViewComboBoxCell).DataSource = SEQ_list
+                DirectCast(row.Cells(3), DataGridViewComboBoxCell).DataSource = name_list
+            Next
 
             'ComboDicからコンボボックスセルを作って値をいれる
             For Each item In ComboDic

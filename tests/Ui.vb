@@ -53,6 +53,11 @@ Friend Module Ui
 
     ''' <summary>Clicks a button while a dialog of the given type shows: the dialog is handed to check, then closed.</summary>
     Public Sub ClickToDialog(ByVal button As Button, ByVal dialogType As Type, ByVal check As Action(Of Form))
+        ToDialog(AddressOf button.PerformClick, dialogType, check)
+    End Sub
+
+    ''' <summary>Does what opens a dialog of the given type: the dialog is handed to check, then closed.</summary>
+    Public Sub ToDialog(ByVal open As Action, ByVal dialogType As Type, ByVal check As Action(Of Form))
         Dim seen As Boolean = False
         Using timer As New System.Windows.Forms.Timer With {.Interval = 50}
             AddHandler timer.Tick,
@@ -64,13 +69,14 @@ Friend Module Ui
                                 check(f)
                             Finally
                                 f.Close()
+                                f.Dispose()
                             End Try
                             Return
                         End If
                     Next
                 End Sub
             timer.Start()
-            button.PerformClick()
+            open()
         End Using
         Assert.True(seen, dialogType.Name & " was not shown")
     End Sub
@@ -85,7 +91,9 @@ Friend Module Ui
     Public Sub TypeCell(ByVal grid As DataGridView, ByVal col As Integer, ByVal row As Integer, ByVal text As String, Optional ByVal nextCol As Integer = 0)
         grid.CurrentCell = grid.Item(col, row)
         grid.BeginEdit(True)
-        If TypeOf grid.EditingControl Is ComboBox Then
+        If TypeOf grid.EditingControl Is DateTimePicker Then
+            CType(grid.EditingControl, DateTimePicker).Value = CDate(text)
+        ElseIf TypeOf grid.EditingControl Is ComboBox Then
             CType(grid.EditingControl, ComboBox).SelectedItem = text
         Else
             grid.EditingControl.Text = text
@@ -127,6 +135,33 @@ Friend Module Ui
     ''' <summary>The sheet grid's data rows, as "day|No|name|quantity".</summary>
     Public Function SheetRows(ByVal grid As DataGridView) As List(Of String)
         Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join("|", {r.Cells(1).Value, r.Cells(2).Value, GetName(CStr(r.Cells(3).Value)), r.Cells(7).Value})).ToList()
+    End Function
+
+    ''' <summary>Opens the detail sheet of a sheet row through its 明細の有無 button (saving the sheet first) and hands it to work.</summary>
+    Public Sub WithMeisai(ByVal sheet As S_hyou, ByVal row As Integer, ByVal work As Action(Of S_Meisai))
+        sheet.gvList.CurrentCell = sheet.gvList.Item(8, row)
+        Dim answers As New MsgBoxAnswers(MsgBoxResult.Yes)
+        ToDialog(Sub() GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(sheet.gvList, {New DataGridViewCellEventArgs(8, row)}),
+                 GetType(S_Meisai),
+                 Sub(f)
+                     answers.Dispose()
+                     work(CType(f, S_Meisai))
+                 End Sub)
+    End Sub
+
+    ''' <summary>Enters one row of a detail sheet: date, purchaser No and quantity.</summary>
+    Public Sub EnterDetail(ByVal detail As S_Meisai, ByVal row As Integer, ByVal day As String, ByVal no As String, ByVal quantity As String)
+        TypeCell(detail.gvList, 1, row, day, 2)
+        TypeCell(detail.gvList, 2, row, no, 1)
+        TypeCell(detail.gvList, 6, row, quantity, 1)
+    End Sub
+
+    ''' <summary>A sheet of 2020/05 with one saved row: day 3, purchaser 1, quantity 100.</summary>
+    Public Function SheetWithARow() As S_hyou
+        SampleData()
+        Dim sheet As S_hyou = NewSheet("2020", "5")
+        EnterRow(sheet, 0, "3", "1", "100")
+        Return sheet
     End Function
 End Module
 

@@ -25,7 +25,7 @@ Public Class BaseForm
 
     Private Sub SetFontRate(ByVal parent As Control, ByVal rate As Single)
         For Each c As Control In parent.Controls
-            If c Is pnlSize Then Continue For
+            If c Is pnlSize OrElse c Is lblVersion Then Continue For
             If Not baseSizes.ContainsKey(c) Then baseSizes(c) = c.Font.SizeInPoints
             c.Font = New Font(c.Font.Name, baseSizes(c) * rate, c.Font.Style, GraphicsUnit.Point, c.Font.GdiCharSet)
             SetFontRate(c, rate)

@@ -57,4 +57,17 @@ Public Class MainMenuTests
                 Next
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub TheSizeChoiceScalesTheCharactersAndBack()
+        Ui.Run(
+            Sub()
+                Dim menu As MainMenu = MainMenu.DefInstance
+                menu.Show()
+                menu.rdBig.Checked = True
+                Assert.Equal(12.0F * 1.4F, menu.CmdEnd.Font.SizeInPoints, 1)
+                menu.rdSmall.Checked = True
+                Assert.Equal(12.0F, menu.CmdEnd.Font.SizeInPoints, 1)
+            End Sub)
+    End Sub
 End Class

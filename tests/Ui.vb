@@ -12,9 +12,7 @@ Friend Module Ui
             Sub()
                 Try
                     Environment.CurrentDirectory = Application.StartupPath
-                    Dim path As String = Application.StartupPath & "/KOKU-A-DB4.mdb"
-                    IO.File.Delete(path)
-                    Process.Start(New ProcessStartInfo("sqlite3", """" & path & """ "".read KOKU-A-DB4.sql""") With {.UseShellExecute = False}).WaitForExit()
+                    MakeDatabase(Application.StartupPath & "/KOKU-A-DB4.mdb")
                     body()
                 Catch ex As Exception
                     failure = ex
@@ -35,9 +33,17 @@ Friend Module Ui
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
-    ''' <summary>Runs SQL on the test's database beside the program's own connection.</summary>
-    Public Sub Sql(ByVal query As String)
-        DAODBEngine_definst.OpenDatabase(Application.StartupPath & "/KOKU-A-DB4.mdb").Execute(query)
+    ''' <summary>A new database from the program's schema script.</summary>
+    Public Sub MakeDatabase(ByVal path As String)
+        IO.File.Delete(path)
+        Process.Start(New ProcessStartInfo("sqlite3", """" & path & """ "".read KOKU-A-DB4.sql""") With {.UseShellExecute = False}).WaitForExit()
+    End Sub
+
+    ''' <summary>Runs SQL on the test's database (or another file) beside the program's own connection.</summary>
+    Public Sub Sql(ByVal query As String, Optional ByVal path As String = Nothing)
+        Dim other As DAO.Database = DAODBEngine_definst.OpenDatabase(If(path, Application.StartupPath & "/KOKU-A-DB4.mdb"))
+        other.Execute(query)
+        other.Close()
     End Sub
 
     ''' <summary>The values of a query's first column, as text.</summary>
@@ -68,8 +74,8 @@ Friend Module Ui
                             Try
                                 check(f)
                             Finally
-                                f.Close()
-                                f.Dispose()
+                                If f.DialogResult = DialogResult.None Then f.Close()
+                                If f.GetType().Assembly Is GetType(MainMenu).Assembly Then f.Dispose()
                             End Try
                             Return
                         End If

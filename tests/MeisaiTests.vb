@@ -141,4 +141,21 @@ Public Class MeisaiTests
                     End Sub)
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub TheGroupFilterNarrowsTheListsOfTheRowBeingEntered()
+        Ui.Run(
+            Sub()
+                Dim sheet As S_hyou = SheetWithARow()
+                Ui.Sql("INSERT INTO t_グループ一覧 VALUES (1, '焼津')")
+                Ui.Sql("INSERT INTO t_グループ登録リスト VALUES (1, 2), (1, 3)")
+                WithMeisai(sheet, 0,
+                    Sub(detail)
+                        Assert.Equal({"1", "2", "3"}, CType(detail.gvList.Item(2, 0), DataGridViewComboBoxCell).DataSource)
+                        detail.CmbGroup.SelectedItem = "焼津"
+                        Assert.Equal({"2", "3"}, CType(detail.gvList.Item(2, 0), DataGridViewComboBoxCell).DataSource)
+                        Assert.Equal({"佐藤次郎   3", "鈴木花子   2"}, CType(detail.gvList.Item(3, 0), DataGridViewComboBoxCell).DataSource)
+                    End Sub)
+            End Sub)
+    End Sub
 End Class

@@ -133,7 +133,7 @@ Public Class SheetTests
                 Assert.Contains("港", sheet.CmbGroup.Items.Cast(Of Object).Select(Function(o) CStr(o)))
                 Assert.Equal({"1", "3"}, Column("SELECT SEQ_購入者 FROM t_グループ登録リスト WHERE グループ番号=1"))
                 sheet.CmbGroup.SelectedItem = "港"
-                Assert.Equal({"1", "3"}, CType(sheet.gvList.Columns(2), DataGridViewComboBoxColumn).DataSource)
+                Assert.Equal({"1", "3"}, CType(sheet.gvList.Item(2, sheet.gvList.RowCount - 1), DataGridViewComboBoxCell).DataSource)
             End Sub)
     End Sub
 

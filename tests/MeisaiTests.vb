@@ -158,4 +158,27 @@ Public Class MeisaiTests
                     End Sub)
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub TheDetailsPurchasersAreRegisteredAsANewGroup()
+        Ui.Run(
+            Sub()
+                Dim sheet As S_hyou = SheetWithARow()
+                WithMeisai(sheet, 0,
+                    Sub(detail)
+                        EnterDetail(detail, 0, "2020/05/03", "2", "100")
+                        Dim answers As New MsgBoxAnswers(MsgBoxResult.Yes)
+                        ClickToDialog(detail.btnGroup, GetType(S_Group1),
+                            Sub(dialog)
+                                answers.Dispose()
+                                Using more As New MsgBoxAnswers()
+                                    CType(dialog, S_Group1).txtGroup.Text = "明細の組"
+                                    CType(dialog, S_Group1).CmdTouroku.PerformClick()
+                                End Using
+                            End Sub)
+                        Assert.Contains("明細の組", detail.CmbGroup.Items.Cast(Of Object).Select(Function(o) CStr(o)))
+                    End Sub)
+                Assert.Equal({"2"}, Column("SELECT SEQ_購入者 FROM t_グループ登録リスト"))
+            End Sub)
+    End Sub
 End Class

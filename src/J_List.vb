@@ -30,7 +30,7 @@ Friend Class J_List
     End Sub
 
     ' 新しい行の新旧フラグは空ではなく False
-    Private Sub gvList_DefaultValuesNeeded(ByVal sender As Object, ByVal e As DataGridViewRowEventArgs) Handles gvList.DefaultValuesNeeded
+    Private Sub gvList_DefaultValuesNeeded(ByVal sender As Object, ByVal e As DataGridViewRowEventArgs) Handles gvList.DefaultValuesNeeded, gvList.UserAddedRow
         e.Row.Cells(1).Value = False
     End Sub
 

@@ -8,23 +8,35 @@ Public Class ListTests
                 menu.Show()
                 menu._Cmd_0.PerformClick()
                 Dim list As J_List = J_List.DefInstance
-                list.gvList.Rows.Add("12-3456-78", True, "東西石油", "東西系列", "", "東京都千代田区1")
-                list.gvList.Rows.Add("12-3456-79", False, "南北燃料", "南北系列", "北港", "大阪府北区2")
+                ' 新しい行に入力し、新旧フラグには触れない
+                Dim office() As String = {"12-3456-78", "", "東西石油", "東西系列", "", "東京都千代田区1"}
+                For Each k As Integer In {0, 2, 3, 5}
+                    TypeCell(list.gvList, k, 0, office(k))
+                Next
+                list.gvList.Rows.Add("12-3456-79", True, "南北燃料", "南北系列", "北港", "大阪府北区2")
+                list.gvList.Rows.Add("12-3456-80", False, "西東燃料", "西東系列", "", "京都府3")
                 list.gvList.Item(2, 0).Value = "東西石油販売"
                 list.gvList.ClearSelection()
-                list.gvList.Item(0, 1).Selected = True
+                list.gvList.Item(0, 2).Selected = True
                 Using answers As New MsgBoxAnswers(MsgBoxResult.Yes, MsgBoxResult.Yes, MsgBoxResult.Ok)
                     list.CmdDelete.PerformClick()
                     list.CmdSave.PerformClick()
                     Assert.Equal("データを保存しました。", answers.Texts.Last())
                 End Using
-                Assert.Equal({"12-3456-78"}, Column("SELECT 登録番号 FROM t_登録番号一覧 WHERE 新旧フラグ=True AND 名称='東西石油販売'"))
+                Assert.Equal({"12-3456-78"}, Column("SELECT 登録番号 FROM t_登録番号一覧 WHERE 新旧フラグ=False AND 名称='東西石油販売'"))
+                Assert.Equal({"12-3456-79"}, Column("SELECT 登録番号 FROM t_登録番号一覧 WHERE 新旧フラグ=True"))
 
                 ClickToDialog(list.CmdPrint, GetType(J_view),
-                    Sub(view) Assert.Equal({"12-3456-78|東西石油販売|東西系列||東京都千代田区1"}, ReportRows(view, "DataSet1")))
+                    Sub(view) Assert.Equal("12-3456-78|東西石油販売|東西系列||東京都千代田区1", ReportRows(view, "DataSet1")(0)))
                 Assert.NotNull(DB)
                 list.CmdReturn.PerformClick()
                 Assert.True(menu.Visible)
+                ' 事業所情報も総括表作成も両方の事業所を開ける
+                menu._Cmd_0.PerformClick()
+                Assert.Equal(3, J_List.DefInstance.gvList.RowCount)
+                J_List.DefInstance.CmdReturn.PerformClick()
+                menu._Cmd_2.PerformClick()
+                Assert.Equal(2, S_Menu.DefInstance.CmbTouroku.Items.Count)
             End Sub)
     End Sub
 

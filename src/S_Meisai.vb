@@ -1300,8 +1300,8 @@ Partial Friend Class S_Meisai
                 nameCmb.DataSource = name2_list
                 numberCmb.Value = item.Value.Number
                 nameCmb.Value = item.Value.Name & "   " & item.Value.Number
-                .Item(2, item.Key) = numberCmb
-                .Item(3, item.Key) = nameCmb
+                .Rows(item.Key).Cells.RemoveAt(2) : .Item(2, item.Key) = numberCmb
+                .Rows(item.Key).Cells.RemoveAt(3) : .Item(3, item.Key) = nameCmb
             Next
         End With
         '---------------------------------------

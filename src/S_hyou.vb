@@ -979,8 +979,8 @@ Friend Class S_hyou
             c3.DataSource = n3
             c2.Value = add.Value.Number
             c3.Value = add.Value.Name & "   " & add.Value.Number
-            g.Item(2, add.Key) = c2
-            g.Item(3, add.Key) = c3
+            g.Rows(add.Key).Cells.RemoveAt(2) : g.Item(2, add.Key) = c2
+            g.Rows(add.Key).Cells.RemoveAt(3) : g.Item(3, add.Key) = c3
         Next
     End Sub
 #End Region

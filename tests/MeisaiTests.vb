@@ -152,10 +152,20 @@ Public Class MeisaiTests
                 WithMeisai(sheet, 0,
                     Sub(detail)
                         Assert.Equal({"1", "2", "3"}, CType(detail.gvList.Item(2, 0), DataGridViewComboBoxCell).DataSource)
+                        EnterDetail(detail, 0, "2020/05/01", "1", "100")
                         detail.CmbGroup.SelectedItem = "焼津"
-                        Assert.Equal({"2", "3"}, CType(detail.gvList.Item(2, 0), DataGridViewComboBoxCell).DataSource)
-                        Assert.Equal({"佐藤次郎   3", "鈴木花子   2"}, CType(detail.gvList.Item(3, 0), DataGridViewComboBoxCell).DataSource)
+                        Assert.Equal({"2", "3"}, CType(detail.gvList.Item(2, 1), DataGridViewComboBoxCell).DataSource)
+                        Assert.Equal({"佐藤次郎   3", "鈴木花子   2"}, CType(detail.gvList.Item(3, 1), DataGridViewComboBoxCell).DataSource)
+                        ' 入力済みの行はセルも値もそのまま、グループ外の購入者は自分の選択肢に残る
+                        Assert.Equal({"2", "3", "1"}, CType(detail.gvList.Item(2, 0), DataGridViewComboBoxCell).DataSource)
+                        Assert.Equal({"1", "山田太郎   1", "焼津市1", "054-1", "100"}, {2, 3, 4, 5, 6}.Select(Function(k) CStr(detail.gvList.Item(k, 0).Value)))
+                        Using saved As New MsgBoxAnswers(MsgBoxResult.Yes)
+                            detail.CmdSave.PerformClick()
+                            Assert.Equal("データを保存しました。", saved.Texts.Last())
+                        End Using
                     End Sub)
+                Assert.Equal({"2020/05/01|1|山田太郎|焼津市1|100"},
+                             Column("SELECT 日付 || '|' || SEQ_購入者 || '|' || 氏名 || '|' || 所在地 || '|' || 購入数量 FROM [ts_202005_12-3456-78_001]"))
             End Sub)
     End Sub
 

@@ -132,8 +132,18 @@ Public Class SheetTests
                 answers.Dispose()
                 Assert.Contains("港", sheet.CmbGroup.Items.Cast(Of Object).Select(Function(o) CStr(o)))
                 Assert.Equal({"1", "3"}, Column("SELECT SEQ_購入者 FROM t_グループ登録リスト WHERE グループ番号=1"))
+                EnterRow(sheet, 2, "5", "2", "30")
                 sheet.CmbGroup.SelectedItem = "港"
                 Assert.Equal({"1", "3"}, CType(sheet.gvList.Item(2, sheet.gvList.RowCount - 1), DataGridViewComboBoxCell).DataSource)
+                ' 入力済みの行はセルも値もそのまま、グループ外の購入者は自分の選択肢に残る
+                Assert.Equal({"3|1|山田太郎|100", "4|3|佐藤次郎|100", "5|2|鈴木花子|30"}, SheetRows(sheet.gvList))
+                Assert.Equal({"1", "3", "2"}, CType(sheet.gvList.Item(2, 2), DataGridViewComboBoxCell).DataSource)
+                Using saved As New MsgBoxAnswers(MsgBoxResult.Yes)
+                    sheet.CmdSave.PerformClick()
+                    Assert.Equal("データを保存しました。", saved.Texts.Last())
+                End Using
+                Assert.Equal({"3|1|山田太郎|焼津市1|100", "4|3|佐藤次郎|焼津市3|100", "5|2|鈴木花子|焼津市2|30"},
+                             Column("SELECT 日付 || '|' || SEQ_購入者 || '|' || 氏名 || '|' || 所在地 || '|' || 購入数量 FROM [" & myTable & "]"))
             End Sub)
     End Sub
 

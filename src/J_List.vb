@@ -48,6 +48,7 @@ Friend Class J_List
     Private Sub CmdPrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CmdPrint.Click
         Dim v As New J_view
         v.ShowDialog()
+        v.Dispose()
     End Sub
 
     Private Sub CmdReturn_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CmdReturn.Click

@@ -40,6 +40,7 @@ Friend Class K_List
     Private Sub CmdPrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CmdPrint.Click
         Dim v As New K_view
         v.ShowDialog()
+        v.Dispose()
     End Sub
 
     Private Sub CmdReturn_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CmdReturn.Click

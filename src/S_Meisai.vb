@@ -578,6 +578,7 @@ Partial Friend Class S_Meisai
         sakuseiD = New S_Meisai2
         '一括登録画面をモーダル表示
         sakuseiD.ShowDialog()
+        sakuseiD.Dispose()
 
         With gvList
             ' The grid is reloaded from the table afterwards, because the dialog may have changed
@@ -859,6 +860,7 @@ Partial Friend Class S_Meisai
 
             SC000Preview = New S_view3
             SC000Preview.ShowDialog()
+            SC000Preview.Dispose()
 
         End With
 
@@ -1348,6 +1350,7 @@ Partial Friend Class S_Meisai
         sSeeForm = New S_Group1
         sSeeForm.Opener = Me
         sSeeForm.ShowDialog(Me)
+        sSeeForm.Dispose()
 
         'グループのコンボボックス初期化[の続き(データの中身変わってるかも)]
         Me.CmbGroup.Items.Clear()

@@ -516,6 +516,7 @@ Friend Class S_hyou
         '総括表印刷起動
         bb = New S_view1
         bb.ShowDialog()
+        bb.Dispose()
     End Sub
 #End Region
 
@@ -1018,6 +1019,7 @@ Friend Class S_hyou
             q = New S_Group
             q.Opener = Me
             q.ShowDialog(Me) '暫定対処
+            q.Dispose()
             ' The group list is reloaded after the dialog closes, so a newly registered group
             ' appears in it, with the blank entry first.
             CmbGroup.Items.Clear()
@@ -1416,6 +1418,7 @@ Friend Class S_hyou
                 s = New S_Meisai
                 s.Opener = Me
                 s.ShowDialog(Me) '暫定対処
+                s.Dispose()
                 '表示反映
                 Dim g As Long = 0
                 If gvList.RowCount > 0 Then

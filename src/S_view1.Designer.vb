@@ -44,8 +44,8 @@ Partial Class S_view1
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "総括表作成支援システム　～総括表の印刷プレビュー～"
         Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
-        Me.Controls.SetChildIndex(Me.ReportViewer1, 0)
         Me.Controls.SetChildIndex(Me.lblVersion, 0)
+        Me.Controls.SetChildIndex(Me.ReportViewer1, 0)
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

@@ -79,6 +79,8 @@ Public Class SheetTests
                         Assert.Equal(11, rows.Count)
                         Assert.Equal("0|3|山田太郎|焼津市1|054-1|焼津漁協|100", rows(0))
                         Assert.Equal("12|3456|78|令和２年５月|令和|東西系列|北港|東京都千代田区1|東西石油", ReportRows(view, "DataSet2").Single())
+                        ' 帳票は版数のラベルより手前にある
+                        Assert.Equal(0, view.Controls.GetChildIndex(CType(view, S_view1).ReportViewer1))
                     End Sub)
                 sheet.Close()
                 sheet = NewSheet("2019", "5")

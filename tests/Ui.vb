@@ -62,20 +62,19 @@ Friend Module Ui
         ToDialog(AddressOf button.PerformClick, dialogType, check)
     End Sub
 
-    ''' <summary>Does what opens a dialog of the given type: the dialog is handed to check, then closed.</summary>
+    ''' <summary>Does what opens a dialog of the given type: the dialog is handed to check, then closed; the program's own dialog must be disposed once that returns.</summary>
     Public Sub ToDialog(ByVal open As Action, ByVal dialogType As Type, ByVal check As Action(Of Form))
-        Dim seen As Boolean = False
+        Dim seen As Form = Nothing
         Using timer As New System.Windows.Forms.Timer With {.Interval = 50}
             AddHandler timer.Tick,
                 Sub()
                     For Each f As Form In Application.OpenForms
-                        If f.GetType() Is dialogType AndAlso f.Visible AndAlso Not seen Then
-                            seen = True
+                        If f.GetType() Is dialogType AndAlso f.Visible AndAlso seen Is Nothing Then
+                            seen = f
                             Try
                                 check(f)
                             Finally
                                 If f.DialogResult = DialogResult.None Then f.Close()
-                                If f.GetType().Assembly Is GetType(MainMenu).Assembly Then f.Dispose()
                             End Try
                             Return
                         End If
@@ -84,7 +83,8 @@ Friend Module Ui
             timer.Start()
             open()
         End Using
-        Assert.True(seen, dialogType.Name & " was not shown")
+        Assert.True(seen IsNot Nothing, dialogType.Name & " was not shown")
+        Assert.True(seen.IsDisposed OrElse seen.GetType().Assembly IsNot GetType(MainMenu).Assembly, dialogType.Name & " was not disposed")
     End Sub
 
     ''' <summary>The rows of a report preview's data set, each row's cells joined with "|".</summary>

@@ -25,8 +25,8 @@ Public Class J_view
 
                 .Reset()
                 .ProcessingMode = ProcessingMode.Local
-                ' Uses the current directory, whereas the database path uses the startup folder.
-                .LocalReport.ReportPath = Environment.CurrentDirectory & "\ListJigyousyo.rdlc"
+                ' Uses the startup folder, as the database path does.
+                .LocalReport.ReportPath = Application.StartupPath & "\ListJigyousyo.rdlc"
 
                 Dim datasourceset As New ReportDataSource
                 ' Must match the dataset name defined in ListJigyousyo.rdlc, or the report shows

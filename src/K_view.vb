@@ -30,11 +30,10 @@ Public Class K_view
             ' added.
             ReportViewer1.Reset()
 
-            ' The report file is found from the current directory but the database from the
-            ' startup folder. These differ when launched from another working folder.
+            ' The report file is found from the startup folder, as the database is.
             ReportViewer1.ProcessingMode = Microsoft.Reporting.WinForms.ProcessingMode.Local
-            'RDLCファイルのパスはカレントディレクトリからの相対パスを指定する
-            ReportViewer1.LocalReport.ReportPath = System.Environment.CurrentDirectory & _
+            'RDLCファイルのパスは起動フォルダからのパスを指定する
+            ReportViewer1.LocalReport.ReportPath = Application.StartupPath & _
                                                     "\ListKounyusya.rdlc"
 
             Dim rds As New Microsoft.Reporting.WinForms.ReportDataSource()

@@ -26,7 +26,7 @@ Public Class S_view1
             With ReportViewer1
                 .Reset()
                 .ProcessingMode = Microsoft.Reporting.WinForms.ProcessingMode.Local
-                .LocalReport.ReportPath = Environment.CurrentDirectory & "\" & ReportFile
+                .LocalReport.ReportPath = Application.StartupPath & "\" & ReportFile
                 .LocalReport.DataSources.Add(New Microsoft.Reporting.WinForms.ReportDataSource With {.Name = "DataSet1", .Value = rows})
                 .LocalReport.DataSources.Add(New Microsoft.Reporting.WinForms.ReportDataSource With {.Name = "DataSet2", .Value = header})
                 .SetDisplayMode(Microsoft.Reporting.WinForms.DisplayMode.PrintLayout)

@@ -26,6 +26,8 @@ Public Class ListTests
                 Assert.Equal({"12-3456-78"}, Column("SELECT 登録番号 FROM t_登録番号一覧 WHERE 新旧フラグ=False AND 名称='東西石油販売'"))
                 Assert.Equal({"12-3456-79"}, Column("SELECT 登録番号 FROM t_登録番号一覧 WHERE 新旧フラグ=True"))
 
+                ' 作業フォルダが起動フォルダと違っても帳票を開ける
+                Environment.CurrentDirectory = IO.Path.GetTempPath()
                 ClickToDialog(list.CmdPrint, GetType(J_view),
                     Sub(view) Assert.Equal("12-3456-78|東西石油販売|東西系列||東京都千代田区1", ReportRows(view, "DataSet1")(0)))
                 Assert.NotNull(DB)
@@ -89,6 +91,8 @@ Public Class ListTests
                     list.CmdDelete.PerformClick()
                     list.CmdSave.PerformClick()
                 End Using
+                ' 作業フォルダが起動フォルダと違っても帳票を開ける
+                Environment.CurrentDirectory = IO.Path.GetTempPath()
                 ClickToDialog(list.CmdPrint, GetType(K_view),
                     Sub(view) Assert.Equal({"1|山田太郎||新しい住所|000-0000|"}, ReportRows(view, "DataSet1")))
                 list.CmdReturn.PerformClick()

@@ -73,6 +73,7 @@ Public Class SheetTests
                 SampleData()
                 Dim sheet As S_hyou = NewSheet("2020", "5")
                 EnterRow(sheet, 0, "3", "1", "100")
+                Environment.CurrentDirectory = IO.Path.GetTempPath()
                 ClickToDialog(sheet.CmdPrint, GetType(S_view1),
                     Sub(view)
                         Dim rows As List(Of String) = ReportRows(view, "DataSet1")

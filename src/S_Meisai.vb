@@ -272,6 +272,7 @@ Partial Friend Class S_Meisai
             Me.CmbGroup.Items.Add(group_RS.Fields(1).Value)
             group_RS.MoveNext()
         End While
+        group_RS.Close()
 
 
         '-----------------------------------------------------------------------------
@@ -432,6 +433,7 @@ Partial Friend Class S_Meisai
                     VRS2.MoveNext()
                 Loop
             End With
+            VRS2.Close()
 
             '更新処理
 
@@ -461,6 +463,7 @@ Partial Friend Class S_Meisai
                     End Select
                 Next
             End With
+            VRS2.Close()
 
         End With
         'データの保存ついでに持ってくる値
@@ -568,6 +571,7 @@ Partial Friend Class S_Meisai
             Me.CmbGroup.Items.Add(group_RS.Fields(1).Value)
             group_RS.MoveNext()
         End While
+        group_RS.Close()
 
         ' データグリッドの初期化　（行削除）
         myTable2 = lblTable.Text
@@ -725,6 +729,7 @@ Partial Friend Class S_Meisai
                 '元(空白行)　新規行しかない場合
                 MsgBox("データがありません。", , "未入力データの確認")
                 .Item(1, 0).Selected = True
+                VRS2.Close()
                 Exit Sub
             End If
 
@@ -1113,14 +1118,14 @@ Partial Friend Class S_Meisai
                     kounyu_rs.Close()
                     kounyu_rs = Nothing
                 End If
-            ' An empty quantity leaves the totals unchanged. A zero is accepted without the
-            ' numeric and integer checks and without recomputing the totals.
+            ' An empty quantity leaves the totals unchanged. Any other value, zero too, is
+            ' checked and the totals are recomputed.
             Case 6 '数量の場合
                 '空文字なら終わり
                 If e.FormattedValue = "" Then
                     Exit Sub
-                ElseIf IsNumeric(e.FormattedValue) = False OrElse CLng(e.FormattedValue) <> 0 Then
-                    '0の場合は判定を行わない
+                Else
+                    '0の場合も判定と合計の再計算を行う
                     '数値チェック
                     If IsNumeric(e.FormattedValue) = False Then
                         '文字列を検出した場合、エラーを表示し処理を中断
@@ -1363,6 +1368,7 @@ Partial Friend Class S_Meisai
             Me.CmbGroup.Items.Add(group_RS.Fields(1).Value)
             group_RS.MoveNext()
         End While
+        group_RS.Close()
         '------
 
 

@@ -129,6 +129,7 @@ Friend Class S_hyou
                         r.Update(1)
                     End If
                 Next
+                r.Close()
             End With
 
             '明細の保存
@@ -136,6 +137,7 @@ Friend Class S_hyou
             r.Edit()
             r.Fields("明細").Value = myMeisai
             r.Update(1)
+            r.Close()
 
             MsgBox("データの保存が完了しました。" & vbLf & "一括入力画面へと移動します。", , "データ保存の確認")
 
@@ -308,6 +310,7 @@ Friend Class S_hyou
                     r.Delete()
                     r.MoveNext()
                 Loop
+                r.Close()
 
                 r = DB.OpenRecordset(myTable)
                 For i = 0 To .RowCount - 1
@@ -651,6 +654,7 @@ Friend Class S_hyou
             lblCyokukin.Text = CStr(s.Fields("直近供給先").Value)
         End If
         lblAdr.Text = CStr(s.Fields("所在地").Value)
+        s.Close()
 
         With gvList
             'データグリッドビューの設定
@@ -826,6 +830,7 @@ Friend Class S_hyou
             CmbGroup.Items.Add(q.Fields(1).Value)
             q.MoveNext()
         Loop
+        q.Close()
 
         'フッター領域の合計を更新
         Dim tGoukei As Long = 0
@@ -1030,6 +1035,7 @@ Friend Class S_hyou
                 CmbGroup.Items.Add(r.Fields(1).Value)
                 r.MoveNext()
             Loop
+            r.Close()
         End If
     End Sub
 #End Region

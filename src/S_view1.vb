@@ -15,25 +15,27 @@ Public Class S_view1
 
         DB.Close()
 
-        Using con As New OleDbConnection(strCon)
-            con.Open()
-            Dim rows As New DataTable, header As New DataTable
-            Dim da As New OleDbDataAdapter(New OleDbCommand("SELECT * FROM " & PrintTable & " ORDER BY [Print SEQ]", con))
-            da.Fill(rows)
-            da = New OleDbDataAdapter(New OleDbCommand("SELECT * FROM " & PrintTable & "ヘッダ", con))
-            da.Fill(header)
+        Try
+            Using con As New OleDbConnection(strCon)
+                con.Open()
+                Dim rows As New DataTable, header As New DataTable
+                Dim da As New OleDbDataAdapter(New OleDbCommand("SELECT * FROM " & PrintTable & " ORDER BY [Print SEQ]", con))
+                da.Fill(rows)
+                da = New OleDbDataAdapter(New OleDbCommand("SELECT * FROM " & PrintTable & "ヘッダ", con))
+                da.Fill(header)
 
-            With ReportViewer1
-                .Reset()
-                .ProcessingMode = Microsoft.Reporting.WinForms.ProcessingMode.Local
-                .LocalReport.ReportPath = Application.StartupPath & "\" & ReportFile
-                .LocalReport.DataSources.Add(New Microsoft.Reporting.WinForms.ReportDataSource With {.Name = "DataSet1", .Value = rows})
-                .LocalReport.DataSources.Add(New Microsoft.Reporting.WinForms.ReportDataSource With {.Name = "DataSet2", .Value = header})
-                .SetDisplayMode(Microsoft.Reporting.WinForms.DisplayMode.PrintLayout)
-                .RefreshReport()
-            End With
-        End Using
-
-        DB = DAODBEngine_definst.OpenDatabase(Application.StartupPath & "\KOKU-A-DB4.mdb")
+                With ReportViewer1
+                    .Reset()
+                    .ProcessingMode = Microsoft.Reporting.WinForms.ProcessingMode.Local
+                    .LocalReport.ReportPath = Application.StartupPath & "\" & ReportFile
+                    .LocalReport.DataSources.Add(New Microsoft.Reporting.WinForms.ReportDataSource With {.Name = "DataSet1", .Value = rows})
+                    .LocalReport.DataSources.Add(New Microsoft.Reporting.WinForms.ReportDataSource With {.Name = "DataSet2", .Value = header})
+                    .SetDisplayMode(Microsoft.Reporting.WinForms.DisplayMode.PrintLayout)
+                    .RefreshReport()
+                End With
+            End Using
+        Finally
+            DB = DAODBEngine_definst.OpenDatabase(Application.StartupPath & "\KOKU-A-DB4.mdb")
+        End Try
     End Sub
 End Class

@@ -109,7 +109,9 @@ Friend Class S_List
 
     Private Sub CmdEdit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CmdEdit.Click
         Dim r As DAO.Recordset = SelectedSheet()
-        If r IsNot Nothing Then OpenSheet(r.Fields("作成年").Value, r.Fields("作成月").Value, r.Fields("テーブル名").Value, r.Fields("明細").Value)
+        If r Is Nothing Then Exit Sub
+        OpenSheet(r.Fields("作成年").Value, r.Fields("作成月").Value, r.Fields("テーブル名").Value, r.Fields("明細").Value)
+        r.Close()
     End Sub
 
     Private Sub CmdDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CmdDelete.Click

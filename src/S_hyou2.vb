@@ -56,12 +56,14 @@ Friend Class S_hyou2
                 If r.Fields("グループ名").Value = group Then number = r.Fields("グループ番号").Value
                 r.MoveNext()
             Loop
+            r.Close()
             members = New List(Of String)
             r = DB.OpenRecordset("t_グループ登録リスト")
             Do Until r.EOF
                 If r.Fields("グループ番号").Value = number Then members.Add(CStr(r.Fields("SEQ_購入者").Value))
                 r.MoveNext()
             Loop
+            r.Close()
         End If
         gvList.Rows.Clear()
         Dim s As DAO.Recordset = DB.OpenRecordset(GetKounyuSQL("0"))

@@ -120,7 +120,7 @@ Friend Class S_hyou
                         r.Fields("購入数量").Value = .Item(7, i).Value
                         ' Unlike the other save paths, detail fields are written only when the
                         ' cell text contains あり, and the flag is always stored as あり.
-                        If CStr(.Item(8, i).Value).Contains("あり") Then
+                        If Convert.ToString(.Item(8, i).Value).Contains("あり") Then
                             r.Fields("明細の有無").Value = "あり"
                             r.Fields("明細テーブル名").Value = .Item(9, i).Value
                             r.Fields("明細氏名").Value = .Item(10, i).Value
@@ -177,7 +177,7 @@ Friend Class S_hyou
         '明細が含まれる行があるのならば警告を発する
         'まず警告を1度だけ発する
         For Each r As DataGridViewRow In rowList
-            If CType(gvList.Item(8, r.Index).Value, String).Contains("あり") Then
+            If Convert.ToString(gvList.Item(8, r.Index).Value).Contains("あり") Then
                 If MsgBox("削除される行のデータには明細が含まれています。" & vbCr _
                           & "このまま削除を続けますと元に戻すことはできません。" & vbCr _
                           & "処理を続けますか？", vbYesNo, "削除の確認") = vbYes Then
@@ -193,7 +193,7 @@ Friend Class S_hyou
 
         '実際にデータを削除
         For Each r As DataGridViewRow In rowList
-            If CType(gvList.Item(8, r.Index).Value, String).Contains("あり") Then
+            If Convert.ToString(gvList.Item(8, r.Index).Value).Contains("あり") Then
                 ' The detail table is dropped from the database at once, so the deletion stands
                 ' even if the sheet is never saved.
                 DB.TableDefs.Delete(CType(gvList.Item(9, r.Index).Value, String))

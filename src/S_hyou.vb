@@ -58,16 +58,16 @@ Friend Class S_hyou
     ' 一括入力                          '
     ' ------------------------- '
     Private Sub CmdAll_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles CmdAll.Click
-        Dim str As Object
+        Dim res As Object
         Dim r As DAO.Recordset
         Dim i, j As Short
 
-        str = MsgBox("一括入力の画面へ移る前に現在の内容を保存します。" & vbLf _
+        res = MsgBox("一括入力の画面へ移る前に現在の内容を保存します。" & vbLf _
                     & "よろしいですか？" & vbLf _
                     & "保存して移動する場合は【はい】" & vbLf _
                     & "移動しない場合は【いいえ】" & vbLf _
                     & "をクリックしてください。", vbYesNo, "入力データの保存の確認")
-        If str = MsgBoxResult.Yes Then
+        If res = MsgBoxResult.Yes Then
 
             ' Every row is checked before anything is written. If any required cell is empty or
             ' zero, the offending cell is selected and nothing in the database changes.
@@ -256,18 +256,18 @@ Friend Class S_hyou
     ' 新規購入者情報入力                '
     ' ------------------------- '
     Private Sub CmdKounyu_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles CmdKounyu.Click
-        Dim str As Object
+        Dim res As Object
         Dim r As DAO.Recordset
         Dim i, j As Integer
 
-        str = MsgBox("新規購入者入力画面へ移る前に現在の内容を保存します。" & vbLf _
+        res = MsgBox("新規購入者入力画面へ移る前に現在の内容を保存します。" & vbLf _
                     & "よろしいですか？" & vbLf _
                     & "保存して移動する場合は【はい】" & vbLf _
                     & "保存しないで移動する場合は【いいえ】" & vbLf _
                     & "移動しない場合は【キャンセル】" & vbLf _
                     & "をクリックしてください。", vbYesNoCancel, "入力データの保存の確認")
 
-        If str = MsgBoxResult.Yes Then
+        If res = MsgBoxResult.Yes Then
 
             '総括表から総括表テーブルへの保存
             With gvList
@@ -351,12 +351,12 @@ Friend Class S_hyou
             myForm = Me.Name
             K_shinki.DefInstance.Show()
 
-        ElseIf str = MsgBoxResult.No Then
+        ElseIf res = MsgBoxResult.No Then
             ' Choosing No opens the new-purchaser form without validating or saving.
             myForm = Me.Name
             K_shinki.DefInstance.Show()
 
-        ElseIf str = MsgBoxResult.Cancel Then
+        ElseIf res = MsgBoxResult.Cancel Then
             Exit Sub
 
         End If
@@ -372,8 +372,7 @@ Friend Class S_hyou
         Dim i, j As Short '総括表印刷テーブル
         Dim k, l, m, n As Short
         Dim s As DAO.Recordset
-        Dim pd As Date
-        Dim bb As S_view1
+        Dim preview As S_view1
 
         With gvList
             ' If the first row is the new-entry row, the sheet has no data rows, so focus is put
@@ -486,7 +485,7 @@ Friend Class S_hyou
         '元売コード
         p.Fields("元売コード").Value = Mid(LblTouroku.Text, 9, 2)
         '処理年月(元号年月)
-        s = DB.OpenRecordset("SELECT TOP 1 * FROM(t_元号) WHERE 年月 <= #" & pd.ToString(CStr(CDate(LblYear.Text & "/" & LblMonth.Text & "/1"))) & "# ORDER BY 年月 DESC;")
+        s = DB.OpenRecordset("SELECT TOP 1 * FROM(t_元号) WHERE 年月 <= #" & CStr(CDate(LblYear.Text & "/" & LblMonth.Text & "/1")) & "# ORDER BY 年月 DESC;")
         ' This is the era year, counted from the start year of the era row found above. Example:
         ' sheet year 2020 with an era starting in 2019 gives 2020 - 2019 + 1 = 2. The first year
         ' of an era gives "1", which is printed as 元.
@@ -517,9 +516,9 @@ Friend Class S_hyou
         p = Nothing
 
         '総括表印刷起動
-        bb = New S_view1
-        bb.ShowDialog()
-        bb.Dispose()
+        preview = New S_view1
+        preview.ShowDialog()
+        preview.Dispose()
     End Sub
 #End Region
 
@@ -764,7 +763,6 @@ Friend Class S_hyou
             s = DB.OpenRecordset(myTable)
             Dim r As DAO.Recordset
             i = 0
-            Dim itemsOfCombo As List(Of String) = New List(Of String)
             Do While s.EOF = False '全ての行に対して
                 gvList.Rows.Add() '行の追加
                 ' Table field k is shown in grid column k + 1, because column 0 holds the SEQ.
@@ -840,7 +838,7 @@ Friend Class S_hyou
             ' count.
             tGoukei += CType(gvList.Item(7, i).Value, Long)
             If CType(gvList.Item(7, i).Value, Long) <> 0 Then
-                tKensuu += CType(1, Short)
+                tKensuu += 1S
             End If
         Next
         LblKei.Text = tGoukei.ToString("#,0")
@@ -1143,10 +1141,9 @@ Friend Class S_hyou
 
         With gvList
             'Enterのみで行間移動に対応
-            Dim bEnter As Boolean = True
             ' The first Case whose expression is True runs. The SEQ cell is refilled from the row
             ' index when it is empty or not numeric.
-            Select Case bEnter
+            Select Case True
                 Case IsNothing(.Item(0, e.RowIndex).Value) OrElse CType(.Item(0, e.RowIndex).Value, String) = ""
                     .Item(0, e.RowIndex).Value = e.RowIndex + 1
                 Case Not IsNumeric(.Item(0, e.RowIndex).Value)
@@ -1283,7 +1280,7 @@ Friend Class S_hyou
                                         tGoukei += CType(If(e.RowIndex = j, e.FormattedValue, gvList.Item(7, j).Value), Long)
 
                                         If CType(If(e.RowIndex = j, e.FormattedValue, gvList.Item(7, j).Value), Long) <> 0 Then
-                                            tKensuu += CType(1, Short)
+                                            tKensuu += 1S
                                         End If
                                     End If
                                 Next

@@ -298,14 +298,14 @@ Partial Friend Class S_Meisai
         Dim iRow As Short
         Dim iCol As Short
 
-        Dim aaa As Object
-        aaa = MsgBox("一括入力の画面へ移る前に現在の内容を保存します。" & vbLf & "よろしいですか？" & vbLf & "保存して移動する場合は【はい】" & vbLf & "移動しない場合は【いいえ】" & vbLf & "をクリックしてください。", MsgBoxStyle.YesNo, "入力データの保存の確認")
+        Dim res As Object
+        res = MsgBox("一括入力の画面へ移る前に現在の内容を保存します。" & vbLf & "よろしいですか？" & vbLf & "保存して移動する場合は【はい】" & vbLf & "移動しない場合は【いいえ】" & vbLf & "をクリックしてください。", MsgBoxStyle.YesNo, "入力データの保存の確認")
 
         '呼び出し元フォーム
         Dim adtHyou As S_hyou = CType(Opener, S_hyou)
 
         ' Declining leaves the screen unchanged and saves nothing.
-        If Not aaa = MsgBoxResult.Yes Then
+        If Not res = MsgBoxResult.Yes Then
             Exit Sub
         End If
 
@@ -401,21 +401,18 @@ Partial Friend Class S_Meisai
                 Next
 
                 Dim TDF2 As DAO.TableDef
-                Dim TblDefs2 As DAO.TableDef
                 'テーブル作成
                 TDF2 = DB.CreateTableDef(myTable2)
-                TblDefs2 = TDF2
 
                 ' The column order here must stay in step with the positional reads in Load and
                 ' after the bulk-entry dialog.
-                TblDefs2.Fields.Append(TblDefs2.CreateField("日付", DAO.DataTypeEnum.dbText, 255))
-                TblDefs2.Fields.Append(TblDefs2.CreateField("SEQ_購入者", DAO.DataTypeEnum.dbInteger))
-                TblDefs2.Fields.Append(TblDefs2.CreateField("氏名", DAO.DataTypeEnum.dbText, 255))
-                TblDefs2.Fields.Append(TblDefs2.CreateField("所在地", DAO.DataTypeEnum.dbText, 255))
-                TblDefs2.Fields.Append(TblDefs2.CreateField("電話番号", DAO.DataTypeEnum.dbText, 20))
-                TblDefs2.Fields.Append(TblDefs2.CreateField("購入数量", DAO.DataTypeEnum.dbLong))
+                TDF2.Fields.Append(TDF2.CreateField("日付", DAO.DataTypeEnum.dbText, 255))
+                TDF2.Fields.Append(TDF2.CreateField("SEQ_購入者", DAO.DataTypeEnum.dbInteger))
+                TDF2.Fields.Append(TDF2.CreateField("氏名", DAO.DataTypeEnum.dbText, 255))
+                TDF2.Fields.Append(TDF2.CreateField("所在地", DAO.DataTypeEnum.dbText, 255))
+                TDF2.Fields.Append(TDF2.CreateField("電話番号", DAO.DataTypeEnum.dbText, 20))
+                TDF2.Fields.Append(TDF2.CreateField("購入数量", DAO.DataTypeEnum.dbLong))
 
-                TblDefs2 = Nothing
 
                 DB.TableDefs.Append(TDF2)
                 lblTable.Text = myTable2
@@ -591,57 +588,57 @@ Partial Friend Class S_Meisai
         End With
 
         Dim konyu2_rs As DAO.Recordset
-        Dim I01_2 As Short
-        Dim I02_2 As Short
+        Dim I1 As Short
+        Dim I2 As Short
         konyu2_rs = DB.OpenRecordset(myTable2)
-        I01_2 = 0
+        I1 = 0
         ' Here field 2 (name) and field 1 (SEQ) are joined as "name   SEQ" to match the name combo
         ' format. Fields 3–5 go to columns 4–6.
         Do Until konyu2_rs.EOF
             gvList.Rows.Add()
-            gvList.Item(0, CInt(I01_2)).Value = I01_2 + 1
-            For I02_2 = 0 To CShort(konyu2_rs.Fields.Count - 1)
+            gvList.Item(0, CInt(I1)).Value = I1 + 1
+            For I2 = 0 To CShort(konyu2_rs.Fields.Count - 1)
                 '購入者SEQとその他を分離処理する
-                If I02_2 = 0 Then
-                    If IsDate(konyu2_rs.Fields(CInt(I02_2)).Value) = True Then
-                        gvList.Item(CInt(I02_2 + 1), CInt(I01_2)).Value = CDate(konyu2_rs.Fields(CInt(I02_2)).Value)
+                If I2 = 0 Then
+                    If IsDate(konyu2_rs.Fields(CInt(I2)).Value) = True Then
+                        gvList.Item(CInt(I2 + 1), CInt(I1)).Value = CDate(konyu2_rs.Fields(CInt(I2)).Value)
                     End If
-                ElseIf I02_2 = 2 Then
+                ElseIf I2 = 2 Then
                     'コンボボックスにput
-                    gvList.Item(CInt(I02_2 + 1), CInt(I01_2)).Value = konyu2_rs.Fields(CInt(I02_2)).Value & "   " & konyu2_rs.Fields(CInt(I02_2 - 1)).Value
+                    gvList.Item(CInt(I2 + 1), CInt(I1)).Value = konyu2_rs.Fields(CInt(I2)).Value & "   " & konyu2_rs.Fields(CInt(I2 - 1)).Value
 
                 Else '通常処理
-                    gvList.Item(CInt(I02_2 + 1), CInt(I01_2)).Value = konyu2_rs.Fields(CInt(I02_2)).Value
+                    gvList.Item(CInt(I2 + 1), CInt(I1)).Value = konyu2_rs.Fields(CInt(I2)).Value
                 End If
             Next
             konyu2_rs.MoveNext()
-            I01_2 = CShort(I01_2 + 1)
+            I1 = CShort(I1 + 1)
         Loop
         konyu2_rs.Close()
         konyu2_rs = Nothing
 
         ' 列幅自動調整
-        For I02_2 = 0 To 6
+        For I2 = 0 To 6
             '通常通りサイズ設定
-            gvList.AutoResizeColumn(CInt(I02_2))
-            If I02_2 = 1 Or I02_2 = 2 Or I02_2 = 3 Then
-                gvList.Columns(I02_2).Width = gvList.Columns(I02_2).Width + 20
+            gvList.AutoResizeColumn(CInt(I2))
+            If I2 = 1 Or I2 = 2 Or I2 = 3 Then
+                gvList.Columns(I2).Width = gvList.Columns(I2).Width + 20
             End If
         Next
 
         ' 合計数量、登録件数算出
-        Dim TotalSuuryo2_4 As Long
-        Dim TouroukuCnt2_4 As Long
-        For I02_2 = 0 To gvList.RowCount - 1
+        Dim TotalSuuryo2 As Long
+        Dim TouroukuCnt2 As Long
+        For I2 = 0 To gvList.RowCount - 1
             ' Non-numeric quantities count as 0 and are not counted as registered.
-            TotalSuuryo2_4 += IIf(IsNumeric(gvList.Item(6, CInt(I02_2)).Value), CLng(gvList.Item(6, CInt(I02_2)).Value), 0)
-            If IsNumeric(gvList.Item(6, CInt(I02_2)).Value) AndAlso CLng(gvList.Item(6, CInt(I02_2)).Value) <> 0 Then
-                TouroukuCnt2_4 = TouroukuCnt2_4 + 1
+            TotalSuuryo2 += IIf(IsNumeric(gvList.Item(6, CInt(I2)).Value), CLng(gvList.Item(6, CInt(I2)).Value), 0)
+            If IsNumeric(gvList.Item(6, CInt(I2)).Value) AndAlso CLng(gvList.Item(6, CInt(I2)).Value) <> 0 Then
+                TouroukuCnt2 = TouroukuCnt2 + 1
             End If
         Next
 
-        LblKei.Text = CStr(TotalSuuryo2_4) '合計数量
-        lblTourokuKensuu.Text = CStr(TouroukuCnt2_4) '登録件数
+        LblKei.Text = CStr(TotalSuuryo2) '合計数量
+        lblTourokuKensuu.Text = CStr(TouroukuCnt2) '登録件数
 
         '---ここまで
 
@@ -719,7 +716,6 @@ Partial Friend Class S_Meisai
         Dim iRow As Short
         Dim nendo As String
         Dim gengoRs As DAO.Recordset
-        Dim gyomuHi As Date
 
         With gvList
 
@@ -830,7 +826,7 @@ Partial Friend Class S_Meisai
                 '購入総括表の日付から元年判定⇒登録年月の取得&登録年月の前年との比較で元年判定を実施
 
                 gengoRs = DB.OpenRecordset("SELECT TOP 1 * FROM(t_元号) WHERE 年月 <= #" & _
-                    gyomuHi.ToString(CStr(CDate(StrConv(VB.Strings.Mid(Me.lblDate.Text, 7, 4) & "/" & VB.Strings.Mid(Me.lblDate.Text, 12, 2), VbStrConv.Narrow) & "/1"))) & _
+                    CStr(CDate(StrConv(VB.Strings.Mid(Me.lblDate.Text, 7, 4) & "/" & VB.Strings.Mid(Me.lblDate.Text, 12, 2), VbStrConv.Narrow) & "/1")) & _
                     "# ORDER BY 年月 DESC;")
 
                 '元年判定文字作成
@@ -861,11 +857,11 @@ Partial Friend Class S_Meisai
 
             '【後処理】画面プレビュー=========================================================================================
             'プレビュー画面表示
-            Dim SC000Preview As S_view3
+            Dim preview As S_view3
 
-            SC000Preview = New S_view3
-            SC000Preview.ShowDialog()
-            SC000Preview.Dispose()
+            preview = New S_view3
+            preview.ShowDialog()
+            preview.Dispose()
 
         End With
 
@@ -957,7 +953,7 @@ Partial Friend Class S_Meisai
 
             ' iDATACHK stays 0 only when no row except the placeholder exists.
             If iDATACHK = 0 Then
-                MsgBox("データが入力されていません。" & Chr(13) & "処理を中止します。", MsgBoxStyle.Critical, "データエラー")
+                MsgBox("データが入力されていません。" & vbCr & "処理を中止します。", MsgBoxStyle.Critical, "データエラー")
                 Exit Sub
             End If
 
@@ -965,7 +961,7 @@ Partial Friend Class S_Meisai
             If CLng(lblSoukatukei.Text) <> CLng(LblKei.Text) Then
                 ' If the user agrees, the summary quantity is replaced by the detail total.
                 ' Answering no stops the save before anything is written.
-                If MsgBox("総括表の購入数量と明細の購入数量が違います。" & Chr(13) & "総括表の購入数量を更新しますか？", MsgBoxStyle.YesNo, "購入数量の確認") = MsgBoxResult.No Then
+                If MsgBox("総括表の購入数量と明細の購入数量が違います。" & vbCr & "総括表の購入数量を更新しますか？", MsgBoxStyle.YesNo, "購入数量の確認") = MsgBoxResult.No Then
                     MsgBox("処理を中止します。")
                     Exit Sub
 
@@ -1001,19 +997,16 @@ Partial Friend Class S_Meisai
                 Next
 
                 Dim TDF1 As DAO.TableDef
-                Dim TblDefs1 As DAO.TableDef
                 'テーブル作成
                 TDF1 = DB.CreateTableDef(myTable2)
-                TblDefs1 = TDF1
 
-                TblDefs1.Fields.Append(TblDefs1.CreateField("日付", DAO.DataTypeEnum.dbText, 255))
-                TblDefs1.Fields.Append(TblDefs1.CreateField("SEQ_購入者", DAO.DataTypeEnum.dbInteger))
-                TblDefs1.Fields.Append(TblDefs1.CreateField("氏名", DAO.DataTypeEnum.dbText, 255))
-                TblDefs1.Fields.Append(TblDefs1.CreateField("所在地", DAO.DataTypeEnum.dbText, 255))
-                TblDefs1.Fields.Append(TblDefs1.CreateField("電話番号", DAO.DataTypeEnum.dbText, 20))
-                TblDefs1.Fields.Append(TblDefs1.CreateField("購入数量", DAO.DataTypeEnum.dbLong))
+                TDF1.Fields.Append(TDF1.CreateField("日付", DAO.DataTypeEnum.dbText, 255))
+                TDF1.Fields.Append(TDF1.CreateField("SEQ_購入者", DAO.DataTypeEnum.dbInteger))
+                TDF1.Fields.Append(TDF1.CreateField("氏名", DAO.DataTypeEnum.dbText, 255))
+                TDF1.Fields.Append(TDF1.CreateField("所在地", DAO.DataTypeEnum.dbText, 255))
+                TDF1.Fields.Append(TDF1.CreateField("電話番号", DAO.DataTypeEnum.dbText, 20))
+                TDF1.Fields.Append(TDF1.CreateField("購入数量", DAO.DataTypeEnum.dbLong))
 
-                TblDefs1 = Nothing
 
                 DB.TableDefs.Append(TDF1)
                 lblTable.Text = myTable2
@@ -1341,9 +1334,9 @@ Partial Friend Class S_Meisai
         '表示時にトランザクション内容が初期化されるため、トランザクションを
         'こちらでコミットする必要はなし
 
-        Dim aaa As MsgBoxResult = MsgBox("明細表に記載されている購入者を新規のグループとして登録しますか？", MsgBoxStyle.YesNo, "新規グループの登録")
+        Dim res As MsgBoxResult = MsgBox("明細表に記載されている購入者を新規のグループとして登録しますか？", MsgBoxStyle.YesNo, "新規グループの登録")
 
-        If aaa = MsgBoxResult.No Then
+        If res = MsgBoxResult.No Then
             'キャンセル時終了
             Exit Sub
         End If
@@ -1491,7 +1484,7 @@ Partial Friend Class S_Meisai
     '業者入力制限
     Private Sub tboxGyousya_KeyPress(ByVal eventSender As Object, ByVal EventArgs As System.Windows.Forms.KeyPressEventArgs) Handles tboxGyousya.KeyPress
         ' Enter moves focus to the next control. Handled suppresses the default key handling.
-        If EventArgs.KeyChar = Chr(13) Then
+        If EventArgs.KeyChar = ControlChars.Cr Then
             Me.SelectNextControl(eventSender, True, True, True, True)
             EventArgs.Handled = True
         End If
@@ -1510,7 +1503,7 @@ Partial Friend Class S_Meisai
     End Sub
 
     Private Sub tboxAddr_KeyPress(ByVal eventSender As Object, ByVal EventArgs As System.Windows.Forms.KeyPressEventArgs) Handles tboxAddr.KeyPress
-        If EventArgs.KeyChar = Chr(13) Then
+        If EventArgs.KeyChar = ControlChars.Cr Then
             Me.SelectNextControl(eventSender, True, True, True, True)
             EventArgs.Handled = True
         End If
@@ -1533,7 +1526,7 @@ Partial Friend Class S_Meisai
     End Sub
 #End Region
 
-#Region "crack"
+#Region "ComboItem&WndProc"
 
     ''' <summary>
     ''' This holds a row's number and name while the combo lists are swapped.

@@ -115,16 +115,16 @@ Friend Class MainMenu
     <Security.Permissions.SecurityPermission(Security.Permissions.SecurityAction.Demand, Flags:=Security.Permissions.SecurityPermissionFlag.UnmanagedCode)> _
     Protected Overrides Sub WndProc(ByRef m As Message)
 
-        ' WM_SYSCOMMND
-        If m.Msg = 274 Then
-            ' SC_CLOSE
-            If (m.WParam.ToInt64() And 65520) = 61536 Then
+        Const WM_SYSCOMMAND As Int32 = &H112
+        Const SC_CLOSE As Int32 = &HF060
+        If m.Msg = WM_SYSCOMMAND Then
+            If (m.WParam.ToInt64() And 65520) = SC_CLOSE Then
                 'フォームの「✕」ボタン押下時に
                 '終了ボタンのクリックイベントを起こす
                 Me.CmdEnd.PerformClick()
                 ' Base processing is skipped, so the close box always goes through the CmdEnd
                 ' confirmation. The low four bits of WParam are masked off, for example 61539 And
-                ' 65520 = 61536.
+                ' 65520 = SC_CLOSE.
                 Exit Sub
             End If
         End If

@@ -62,7 +62,7 @@ Partial Friend Class S_Meisai
         Dim hyousyo As Short
 
         '表示データの取得
-        hyousyo = CShort(adtHyou.gvList.Item(1, CShort(myR)).Value)
+        hyousyo = CShort(adtHyou.gvList.Item(1, myR).Value)
 
         LblTouroku.Text = myTouroku
 
@@ -73,20 +73,20 @@ Partial Friend Class S_Meisai
 
         ' With no summary quantity, 0 is shown, so the save-time comparison still has a number to
         ' work with.
-        If IsNothing(adtHyou.gvList.Item(7, CShort(myR)).Value) = True Then
+        If IsNothing(adtHyou.gvList.Item(7, myR).Value) = True Then
             lblSoukatukei.Text = CStr(0)
         Else
-            lblSoukatukei.Text = CStr(adtHyou.gvList.Item(7, CShort(myR)).Value)
+            lblSoukatukei.Text = CStr(adtHyou.gvList.Item(7, myR).Value)
         End If
 
-        If IsDBNull(adtHyou.gvList.Item(9, CShort(myR)).Value) = True OrElse IsNothing(adtHyou.gvList.Item(9, CShort(myR)).Value) = True OrElse adtHyou.gvList.Item(9, CShort(myR)).Value = "" Then
+        If IsDBNull(adtHyou.gvList.Item(9, myR).Value) = True OrElse IsNothing(adtHyou.gvList.Item(9, myR).Value) = True OrElse adtHyou.gvList.Item(9, myR).Value = "" Then
             '物件名が未入力の場合
         Else
-            lblTable.Text = CStr(adtHyou.gvList.Item(9, CShort(myR)).Value)
+            lblTable.Text = CStr(adtHyou.gvList.Item(9, myR).Value)
 
         End If
-        tboxGyousya.Text = GetName(CStr(adtHyou.gvList.Item(3, CShort(myR)).Value))
-        tboxAddr.Text = CStr(adtHyou.gvList.Item(4, CShort(myR)).Value)
+        tboxGyousya.Text = GetName(CStr(adtHyou.gvList.Item(3, myR).Value))
+        tboxAddr.Text = CStr(adtHyou.gvList.Item(4, myR).Value)
 
         With gvList
             'データグリッドビュー初期設定
@@ -204,9 +204,9 @@ Partial Friend Class S_Meisai
             DirectCast(.Item(3, 0), DataGridViewComboBoxCell).DataSource = name_list
 
             ' Rows are loaded only when the summary row already names a detail table in column 9.
-            If Not IsDBNull(adtHyou.gvList.Item(9, CShort(myR)).Value) AndAlso adtHyou.gvList.Item(9, CShort(myR)).Value <> "" Then
+            If Not IsDBNull(adtHyou.gvList.Item(9, myR).Value) AndAlso adtHyou.gvList.Item(9, myR).Value <> "" Then
 
-                Dim Tablename As String = CStr(adtHyou.gvList.Item(9, CShort(myR)).Value)
+                Dim Tablename As String = CStr(adtHyou.gvList.Item(9, myR).Value)
                 ' Fields are read by position and must be, in order: 日付, SEQ_購入者, 氏名, 所在地, 電話番号,
                 ' 購入数量. This is the order the save code creates.
                 Dim konyu_rs As DAO.Recordset = DB.OpenRecordset(Tablename)
@@ -284,8 +284,8 @@ Partial Friend Class S_Meisai
             For I1 = 0 To .RowCount - 1
                 ' CLng of an empty cell gives 0, so the placeholder row adds nothing to the
                 ' totals.
-                TotalSuuryo2 += CLng(.Item(6, CInt(I1)).Value)
-                If CLng(.Item(6, CInt(I1)).Value) <> 0 Then
+                TotalSuuryo2 += CLng(.Item(6, I1).Value)
+                If CLng(.Item(6, I1).Value) <> 0 Then
                     TouroukuCnt2 += 1
                 End If
             Next
@@ -314,7 +314,7 @@ Partial Friend Class S_Meisai
             .ClearSelection()
 
             For iRow = 0 To CShort(.RowCount - 1)
-                Select Case .Rows(CInt(iRow)).IsNewRow
+                Select Case .Rows(iRow).IsNewRow
                     Case False
 
                         '未入力項目のチェック（空白行）
@@ -322,32 +322,32 @@ Partial Friend Class S_Meisai
                         For iCol = 1 To CShort(.ColumnCount - 1)
                             Select Case iCol
                                 Case 1  '日付の場合
-                                    If IsNothing(.Item(CInt(iCol), CInt(iRow)).Value) = True Then
+                                    If IsNothing(.Item(iCol, iRow).Value) = True Then
                                         MsgBox("未入力の個所があります。" & vbLf & "入力をしてください。", , "未入力データの確認")
-                                        .Item(CInt(iCol), CInt(iRow)).Selected = True
+                                        .Item(iCol, iRow).Selected = True
                                         Exit Sub
-                                    ElseIf IsDBNull(.Item(CInt(iCol), CInt(iRow)).Value) = True Then
+                                    ElseIf IsDBNull(.Item(iCol, iRow).Value) = True Then
                                         MsgBox("未入力の個所があります。" & vbLf & "入力をしてください。", , "未入力データの確認")
-                                        .Item(CInt(iCol), CInt(iRow)).Selected = True
+                                        .Item(iCol, iRow).Selected = True
                                         Exit Sub
                                     End If
 
                                 Case 2, 6 ' ナンバーと購入数量の場合
-                                    If IsNothing(.Item(CInt(iCol), CInt(iRow)).Value) = True OrElse (IsNumeric(.Item(CInt(iCol), CInt(iRow)).Value) AndAlso CLng(.Item(CInt(iCol), CInt(iRow)).Value) = 0) Then
+                                    If IsNothing(.Item(iCol, iRow).Value) = True OrElse (IsNumeric(.Item(iCol, iRow).Value) AndAlso CLng(.Item(iCol, iRow).Value) = 0) Then
                                         MsgBox("未入力の個所があります。" & vbLf & "入力をしてください。", , "未入力データの確認")
-                                        .Item(CInt(iCol), CInt(iRow)).Selected = True
+                                        .Item(iCol, iRow).Selected = True
                                         Exit Sub
-                                    ElseIf IsNumeric(.Item(CInt(iCol), CInt(iRow)).Value) = False Then
+                                    ElseIf IsNumeric(.Item(iCol, iRow).Value) = False Then
                                         MsgBox("文字が混在しています。ご確認ください。", , "入力エラー")
-                                        .Item(CInt(iCol), CInt(iRow)).Value = ""
-                                        .Item(CInt(iCol), CInt(iRow)).Selected = True
+                                        .Item(iCol, iRow).Value = ""
+                                        .Item(iCol, iRow).Selected = True
                                         Exit Sub
                                     End If
 
                                 Case 3 To 5 '氏名、所在地、電話の場合
-                                    If .Item(CInt(iCol), CInt(iRow)).Value = "" Then
+                                    If .Item(iCol, iRow).Value = "" Then
                                         MsgBox("未入力の個所があります。" & vbLf & "入力をしてください。", , "未入力データの確認")
-                                        .Item(CInt(iCol), CInt(iRow)).Selected = True
+                                        .Item(iCol, iRow).Selected = True
                                         Exit Sub
                                     End If
                             End Select
@@ -356,15 +356,15 @@ Partial Friend Class S_Meisai
 
                         ' This integer check compares the double and long readings of the
                         ' quantity. For example, 12.5 gives 12.5 ≠ 12 and is rejected.
-                        If IsNumeric(.Item(6, CInt(iRow)).Value) = False Then
+                        If IsNumeric(.Item(6, iRow).Value) = False Then
                             '購入数量が数値以外の場合
                             MsgBox("文字が混在しています。ご確認ください。", , "入力エラー")
-                            .Item(6, CInt(iRow)).Selected = True
+                            .Item(6, iRow).Selected = True
                             Exit Sub
-                        ElseIf CDbl(.Item(6, CInt(iRow)).Value) <> CLng(.Item(6, CInt(iRow)).Value) Then
+                        ElseIf CDbl(.Item(6, iRow).Value) <> CLng(.Item(6, iRow).Value) Then
                             '購入数量が数値(小数点などあり)の場合
                             MsgBox("購入数量は整数で入力してください。", , "購入数量エラー")
-                            .Item(6, CInt(iRow)).Selected = True
+                            .Item(6, iRow).Selected = True
                             Exit Sub
 
                         End If
@@ -394,7 +394,7 @@ Partial Friend Class S_Meisai
                 For iRow = 0 To CShort(DB.TableDefs.Count - 1)
                     ' A leftover table with the same name is dropped, so a repeated counter
                     ' overwrites the earlier detail table.
-                    If DB.TableDefs(CInt(iRow)).Name = myTable2 Then
+                    If DB.TableDefs(iRow).Name = myTable2 Then
                         DB.TableDefs.Delete(myTable2)
                         Exit For
                     End If
@@ -437,20 +437,20 @@ Partial Friend Class S_Meisai
             VRS2 = DB.OpenRecordset(myTable2)
             With VRS2
                 For iRow = 0 To CShort(gvList.RowCount - 1)
-                    Select Case gvList.Rows(CInt(iRow)).IsNewRow
+                    Select Case gvList.Rows(iRow).IsNewRow
                         Case False
                             .AddNew()
                             ' Only the date part is stored; the text field receives it converted
                             ' to a string.
-                            .Fields("日付").Value = CDate(gvList.Item(1, CInt(iRow)).Value).Date
-                            .Fields("SEQ_購入者").Value = gvList.Item(2, CInt(iRow)).Value
+                            .Fields("日付").Value = CDate(gvList.Item(1, iRow).Value).Date
+                            .Fields("SEQ_購入者").Value = gvList.Item(2, iRow).Value
 
                             'ナンバーのコンボボックスなくなる為
-                            .Fields("氏名").Value = GetName(CStr(gvList.Item(3, CInt(iRow)).Value))
+                            .Fields("氏名").Value = GetName(CStr(gvList.Item(3, iRow).Value))
 
-                            .Fields("所在地").Value = gvList.Item(4, CInt(iRow)).Value
-                            .Fields("電話番号").Value = gvList.Item(5, CInt(iRow)).Value
-                            .Fields("購入数量").Value = gvList.Item(6, CInt(iRow)).Value
+                            .Fields("所在地").Value = gvList.Item(4, iRow).Value
+                            .Fields("電話番号").Value = gvList.Item(5, iRow).Value
+                            .Fields("購入数量").Value = gvList.Item(6, iRow).Value
                             ' 1 is dbUpdateRegular. False means the update is not forced over
                             ' changes made by others.
                             .Update(1, False)
@@ -467,13 +467,13 @@ Partial Friend Class S_Meisai
         '日付、Noのコンボボックス、氏名のコンボボックス、所在地、電話、購入数量を合計して3面へ
 
         '明細の保存の場合
-        CType(adtHyou.gvList(8, CInt(adtHyou.gvList.CurrentCell.RowIndex)), DataGridViewButtonCell).UseColumnTextForButtonValue = False
+        CType(adtHyou.gvList(8, adtHyou.gvList.CurrentCell.RowIndex), DataGridViewButtonCell).UseColumnTextForButtonValue = False
         ' The button cell no longer shows the column text (set just above), so this value is what
         ' it displays. "あり" marks the summary row as having details.
-        adtHyou.gvList(8, CInt(adtHyou.gvList.CurrentCell.RowIndex)).Value = "あり"
-        adtHyou.gvList(9, CInt(adtHyou.gvList.CurrentCell.RowIndex)).Value = Me.lblTable.Text
-        adtHyou.gvList(10, CInt(adtHyou.gvList.CurrentCell.RowIndex)).Value = CStr(Me.tboxGyousya.Text)
-        adtHyou.gvList(11, CInt(adtHyou.gvList.CurrentCell.RowIndex)).Value = CStr(Me.tboxAddr.Text)
+        adtHyou.gvList(8, adtHyou.gvList.CurrentCell.RowIndex).Value = "あり"
+        adtHyou.gvList(9, adtHyou.gvList.CurrentCell.RowIndex).Value = Me.lblTable.Text
+        adtHyou.gvList(10, adtHyou.gvList.CurrentCell.RowIndex).Value = Me.tboxGyousya.Text
+        adtHyou.gvList(11, adtHyou.gvList.CurrentCell.RowIndex).Value = Me.tboxAddr.Text
 
         MsgBox("データの保存が完了しました。" & vbLf & "一括入力画面へと移動します。", , "データ保存の確認")
 
@@ -596,19 +596,19 @@ Partial Friend Class S_Meisai
         ' format. Fields 3–5 go to columns 4–6.
         Do Until konyu2_rs.EOF
             gvList.Rows.Add()
-            gvList.Item(0, CInt(I1)).Value = I1 + 1
+            gvList.Item(0, I1).Value = I1 + 1
             For I2 = 0 To CShort(konyu2_rs.Fields.Count - 1)
                 '購入者SEQとその他を分離処理する
                 If I2 = 0 Then
-                    If IsDate(konyu2_rs.Fields(CInt(I2)).Value) = True Then
-                        gvList.Item(CInt(I2 + 1), CInt(I1)).Value = CDate(konyu2_rs.Fields(CInt(I2)).Value)
+                    If IsDate(konyu2_rs.Fields(I2).Value) = True Then
+                        gvList.Item(I2 + 1, I1).Value = CDate(konyu2_rs.Fields(I2).Value)
                     End If
                 ElseIf I2 = 2 Then
                     'コンボボックスにput
-                    gvList.Item(CInt(I2 + 1), CInt(I1)).Value = konyu2_rs.Fields(CInt(I2)).Value & "   " & konyu2_rs.Fields(CInt(I2 - 1)).Value
+                    gvList.Item(I2 + 1, I1).Value = konyu2_rs.Fields(I2).Value & "   " & konyu2_rs.Fields(I2 - 1).Value
 
                 Else '通常処理
-                    gvList.Item(CInt(I2 + 1), CInt(I1)).Value = konyu2_rs.Fields(CInt(I2)).Value
+                    gvList.Item(I2 + 1, I1).Value = konyu2_rs.Fields(I2).Value
                 End If
             Next
             konyu2_rs.MoveNext()
@@ -620,7 +620,7 @@ Partial Friend Class S_Meisai
         ' 列幅自動調整
         For I2 = 0 To 6
             '通常通りサイズ設定
-            gvList.AutoResizeColumn(CInt(I2))
+            gvList.AutoResizeColumn(I2)
             If I2 = 1 Or I2 = 2 Or I2 = 3 Then
                 gvList.Columns(I2).Width = gvList.Columns(I2).Width + 20
             End If
@@ -631,8 +631,8 @@ Partial Friend Class S_Meisai
         Dim TouroukuCnt2 As Long
         For I2 = 0 To gvList.RowCount - 1
             ' Non-numeric quantities count as 0 and are not counted as registered.
-            TotalSuuryo2 += IIf(IsNumeric(gvList.Item(6, CInt(I2)).Value), CLng(gvList.Item(6, CInt(I2)).Value), 0)
-            If IsNumeric(gvList.Item(6, CInt(I2)).Value) AndAlso CLng(gvList.Item(6, CInt(I2)).Value) <> 0 Then
+            TotalSuuryo2 += IIf(IsNumeric(gvList.Item(6, I2).Value), CLng(gvList.Item(6, I2).Value), 0)
+            If IsNumeric(gvList.Item(6, I2).Value) AndAlso CLng(gvList.Item(6, I2).Value) <> 0 Then
                 TouroukuCnt2 = TouroukuCnt2 + 1
             End If
         Next
@@ -674,15 +674,15 @@ Partial Friend Class S_Meisai
 
             ' Column 0 is renumbered so it always shows 1..n after a removal.
             For i = 0 To CShort(.Rows.Count - 1)
-                .Item(0, CInt(i)).Value = i + 1
+                .Item(0, i).Value = i + 1
             Next
 
             ' 合計数量、登録件数算出
             Dim TotalSuuryo2 As Long
             Dim TouroukuCnt2 As Long
             For i = 0 To CShort(.RowCount - 1)
-                TotalSuuryo2 += If(IsNumeric(.Item(6, CInt(i)).Value), CLng(.Item(6, i).Value), 0)
-                If IsNumeric(.Item(6, CInt(i)).Value) AndAlso CLng(.Item(6, CInt(i)).Value) <> 0 Then
+                TotalSuuryo2 += If(IsNumeric(.Item(6, i).Value), CLng(.Item(6, i).Value), 0)
+                If IsNumeric(.Item(6, i).Value) AndAlso CLng(.Item(6, i).Value) <> 0 Then
                     TouroukuCnt2 = TouroukuCnt2 + 1
                 End If
             Next
@@ -699,7 +699,7 @@ Partial Friend Class S_Meisai
 
         Dim i As Short
         For i = 0 To CShort(gvList.RowCount - 1)
-            gvList.Item(0, CInt(i)).Value = i + 1
+            gvList.Item(0, i).Value = i + 1
         Next
 
     End Sub
@@ -730,7 +730,7 @@ Partial Friend Class S_Meisai
             End If
 
             For iRow = 0 To CShort(.RowCount - 1)
-                Select Case .Rows(CInt(iRow)).IsNewRow
+                Select Case .Rows(iRow).IsNewRow
                     Case False
                         VRS2.AddNew()
                         ' Print SEQ is the grid row index, so the printed order follows the
@@ -738,33 +738,33 @@ Partial Friend Class S_Meisai
                         VRS2.Fields("Print SEQ").Value = iRow
 
                         ' -----　　購入総括表の日付⇒明細の日付　設定　-----
-                        If Strings.Len(.Item(1, CInt(iRow)).Value) <> 0 Then
+                        If Strings.Len(.Item(1, iRow).Value) <> 0 Then
                             ' Characters 6–10 of the cell text become the printed date. With a
                             ' yyyy/MM/dd short date format this is the MM/dd part.
                             VRS2.Fields("日付").Value = _
-                                    VB.Strings.Mid(CStr(.Item(1, CInt(iRow)).Value), 6, 5)
+                                    VB.Strings.Mid(CStr(.Item(1, iRow).Value), 6, 5)
                         End If
 
-                        If Strings.Len(.Item(3, CInt(iRow)).Value) <> 0 Then
+                        If Strings.Len(.Item(3, iRow).Value) <> 0 Then
                             ' The name is cut to 26 characters and the address to 42 to fit the
                             ' printed columns.
                             VRS2.Fields("氏名").Value = _
-                                        VB.Strings.Mid(GetName(CStr(.Item(3, CInt(iRow)).Value)), 1, 26)
+                                        VB.Strings.Mid(GetName(CStr(.Item(3, iRow).Value)), 1, 26)
                         End If
 
-                        If Strings.Len(.Item(4, CInt(iRow)).Value) <> 0 Then
+                        If Strings.Len(.Item(4, iRow).Value) <> 0 Then
                             VRS2.Fields("所在地").Value = _
-                                        VB.Strings.Mid(CStr(.Item(4, CInt(iRow)).Value), 1, 42)
+                                        VB.Strings.Mid(CStr(.Item(4, iRow).Value), 1, 42)
                         End If
 
-                        If Strings.Len(.Item(5, CInt(iRow)).Value) <> 0 Then
-                            VRS2.Fields("電話番号").Value = .Item(5, CInt(iRow)).Value
+                        If Strings.Len(.Item(5, iRow).Value) <> 0 Then
+                            VRS2.Fields("電話番号").Value = .Item(5, iRow).Value
                         End If
 
                         'IsDBNull⇒空白行を出力させないため追加 2013-09-17
                         '2013/11/05 購入数量は０の場合表示
-                        If Not IsDBNull(.Item(6, CInt(iRow)).Value) Then
-                            VRS2.Fields("購入数量").Value = .Item(6, CInt(iRow)).Value
+                        If Not IsDBNull(.Item(6, iRow).Value) Then
+                            VRS2.Fields("購入数量").Value = .Item(6, iRow).Value
                         End If
 
                         VRS2.Update(1, False)
@@ -909,7 +909,7 @@ Partial Friend Class S_Meisai
             .ClearSelection()
 
             For iRow = 0 To CShort(.RowCount - 1)
-                Select Case .Rows(CInt(iRow)).IsNewRow
+                Select Case .Rows(iRow).IsNewRow
                     Case False
                         iDATACHK = 999
                         '未入力項目のチェック（空白行）
@@ -917,29 +917,29 @@ Partial Friend Class S_Meisai
                         For iCol = 1 To CShort(.ColumnCount - 1)
                             Select Case iCol
                                 Case 1  '日付の場合
-                                    If IsNothing(.Item(CInt(iCol), CInt(iRow)).Value) = True OrElse Not IsDate(.Item(CInt(iCol), CInt(iRow)).Value) Then
+                                    If IsNothing(.Item(iCol, iRow).Value) = True OrElse Not IsDate(.Item(iCol, iRow).Value) Then
                                         MsgBox("日付が未入力です。" & vbLf & "入力をしてください。", , "未入力データの確認")
-                                        .Item(CInt(iCol), CInt(iRow)).Selected = True
+                                        .Item(iCol, iRow).Selected = True
                                         Exit Sub
                                     End If
 
                                 Case 2, 6 ' ナンバーと購入数量の場合
-                                    If (IsNothing(.Item(CInt(iCol), CInt(iRow)).Value) = False AndAlso IsNumeric(.Item(CInt(iCol), CInt(iRow)).Value)) = False OrElse CLng(.Item(CInt(iCol), CInt(iRow)).Value) = 0 Then
+                                    If (IsNothing(.Item(iCol, iRow).Value) = False AndAlso IsNumeric(.Item(iCol, iRow).Value)) = False OrElse CLng(.Item(iCol, iRow).Value) = 0 Then
                                         MsgBox("未入力の個所があります。" & vbLf & "入力をしてください。", , "未入力データの確認")
-                                        .Item(CInt(iCol), CInt(iRow)).Selected = True
+                                        .Item(iCol, iRow).Selected = True
                                         Exit Sub
-                                    ElseIf IsNumeric(.Item(CInt(iCol), CInt(iRow)).Value) = False Then
+                                    ElseIf IsNumeric(.Item(iCol, iRow).Value) = False Then
                                         MsgBox("文字が混在しています。ご確認ください。", , "入力エラー")
-                                        .Item(CInt(iCol), CInt(iRow)).Value = ""
-                                        .Item(CInt(iCol), CInt(iRow)).Selected = True
+                                        .Item(iCol, iRow).Value = ""
+                                        .Item(iCol, iRow).Selected = True
                                         Exit Sub
                                     End If
 
                                 Case 3 To 5 '氏名、所在地、電話の場合
-                                    If IsNothing(.Item(CInt(iCol), CInt(iRow)).Value) = True OrElse .Item(CInt(iCol), CInt(iRow)).Value = "" Then
+                                    If IsNothing(.Item(iCol, iRow).Value) = True OrElse .Item(iCol, iRow).Value = "" Then
                                         MsgBox("未入力の個所があります。" & vbLf & "入力をしてください。", , "未入力データの確認")
-                                        .Item(CInt(iCol), CInt(iRow)).Value = ""
-                                        .Item(CInt(iCol), CInt(iRow)).Selected = True
+                                        .Item(iCol, iRow).Value = ""
+                                        .Item(iCol, iRow).Selected = True
                                         Exit Sub
                                     End If
                             End Select
@@ -974,7 +974,7 @@ Partial Friend Class S_Meisai
             End If
 
             '明細の保存の場合
-            adtHyou.gvList(7, CInt(adtHyou.gvList.CurrentCell.RowIndex)).Value = LblKei.Text
+            adtHyou.gvList(7, adtHyou.gvList.CurrentCell.RowIndex).Value = LblKei.Text
 
             'ここからDAOで保存
             '各店舗のテーブルがない場合は作成
@@ -990,7 +990,7 @@ Partial Friend Class S_Meisai
 
                 ' 同テーブル名が存在している場合、一度削除する
                 For iRow = 0 To CShort(DB.TableDefs.Count - 1)
-                    If DB.TableDefs(CInt(iRow)).Name = myTable2 Then
+                    If DB.TableDefs(iRow).Name = myTable2 Then
                         DB.TableDefs.Delete(myTable2)
                         Exit For
                     End If
@@ -1021,18 +1021,18 @@ Partial Friend Class S_Meisai
             VRS1 = DB.OpenRecordset(myTable2)
 
             For iRow = 0 To CShort(gvList.RowCount - 1)
-                Select Case gvList.Rows(CInt(iRow)).IsNewRow
+                Select Case gvList.Rows(iRow).IsNewRow
                     Case False
                         With VRS1
                             .AddNew()
-                            .Fields("日付").Value = CDate(gvList.Item(1, CInt(iRow)).Value).Date
-                            .Fields("SEQ_購入者").Value = gvList.Item(2, CInt(iRow)).Value   'ナンバーのコンボボックスなくなる為
+                            .Fields("日付").Value = CDate(gvList.Item(1, iRow).Value).Date
+                            .Fields("SEQ_購入者").Value = gvList.Item(2, iRow).Value   'ナンバーのコンボボックスなくなる為
 
-                            .Fields("氏名").Value = GetName(CStr(gvList.Item(3, CInt(iRow)).Value))
+                            .Fields("氏名").Value = GetName(CStr(gvList.Item(3, iRow).Value))
 
-                            .Fields("所在地").Value = gvList.Item(4, CInt(iRow)).Value
-                            .Fields("電話番号").Value = gvList.Item(5, CInt(iRow)).Value
-                            .Fields("購入数量").Value = gvList.Item(6, CInt(iRow)).Value
+                            .Fields("所在地").Value = gvList.Item(4, iRow).Value
+                            .Fields("電話番号").Value = gvList.Item(5, iRow).Value
+                            .Fields("購入数量").Value = gvList.Item(6, iRow).Value
                             .Update(1, False)
 
                         End With
@@ -1047,11 +1047,11 @@ Partial Friend Class S_Meisai
         End With
 
         '明細の保存の場合
-        CType(adtHyou.gvList(8, CInt(adtHyou.gvList.CurrentCell.RowIndex)), DataGridViewButtonCell).UseColumnTextForButtonValue = False
-        adtHyou.gvList(8, CInt(adtHyou.gvList.CurrentCell.RowIndex)).Value = "あり"
-        adtHyou.gvList(9, CInt(adtHyou.gvList.CurrentCell.RowIndex)).Value = Me.lblTable.Text
-        adtHyou.gvList(10, CInt(adtHyou.gvList.CurrentCell.RowIndex)).Value = CStr(Me.tboxGyousya.Text)
-        adtHyou.gvList(11, CInt(adtHyou.gvList.CurrentCell.RowIndex)).Value = CStr(Me.tboxAddr.Text)
+        CType(adtHyou.gvList(8, adtHyou.gvList.CurrentCell.RowIndex), DataGridViewButtonCell).UseColumnTextForButtonValue = False
+        adtHyou.gvList(8, adtHyou.gvList.CurrentCell.RowIndex).Value = "あり"
+        adtHyou.gvList(9, adtHyou.gvList.CurrentCell.RowIndex).Value = Me.lblTable.Text
+        adtHyou.gvList(10, adtHyou.gvList.CurrentCell.RowIndex).Value = Me.tboxGyousya.Text
+        adtHyou.gvList(11, adtHyou.gvList.CurrentCell.RowIndex).Value = Me.tboxAddr.Text
 
         '明細の保存の場合
 
@@ -1152,8 +1152,8 @@ Partial Friend Class S_Meisai
                     With gvList
                         '画面上の入力値から合計数量と登録件数を算出する（データベース上の値ではない）
                         For i As Short = 0 To CShort(.RowCount - 1)
-                            If .Rows(CInt(i)).IsNewRow = False Then
-                                If IsDBNull(e.FormattedValue) = False AndAlso IsDBNull(.Item(6, CInt(i)).Value) = False Then
+                            If .Rows(i).IsNewRow = False Then
+                                If IsDBNull(e.FormattedValue) = False AndAlso IsDBNull(.Item(6, i).Value) = False Then
                                     ' The row being validated has not committed its value yet, so
                                     ' its pending FormattedValue is used in place of the cell
                                     ' value. Otherwise the totals would lag one edit behind.
@@ -1177,7 +1177,7 @@ Partial Friend Class S_Meisai
         For i As Short = 0 To 6
             ' Columns are re-fitted after every validation because lookups can change the text
             ' width.
-            gvList.AutoResizeColumn(CInt(i))
+            gvList.AutoResizeColumn(i)
             If i = 1 Or i = 2 Or i = 3 Then
                 gvList.Columns(i).Width = gvList.Columns(i).Width + 20
             End If
@@ -1316,9 +1316,9 @@ Partial Friend Class S_Meisai
         With gvList
             ' At least one data row must have a number before a group can be built from the grid.
             For i = 0 To CShort(.RowCount - 1)
-                If .Rows(CInt(i)).IsNewRow Then
+                If .Rows(i).IsNewRow Then
                     Continue For
-                ElseIf IsNothing(.Item(2, CInt(i)).Value) Then
+                ElseIf IsNothing(.Item(2, i).Value) Then
                     Continue For
                 End If
                 kounyu = 1
@@ -1470,10 +1470,10 @@ Partial Friend Class S_Meisai
         If Me.lblTable.Text <> "" Then
             DB.TableDefs.Delete(Me.lblTable.Text)
             Dim adtHyou As S_hyou = CType(Opener, S_hyou)
-            adtHyou.gvList(8, CInt(adtHyou.gvList.CurrentCell.RowIndex)).Value = ""
-            adtHyou.gvList(9, CInt(adtHyou.gvList.CurrentCell.RowIndex)).Value = ""
-            adtHyou.gvList(10, CInt(adtHyou.gvList.CurrentCell.RowIndex)).Value = ""
-            adtHyou.gvList(11, CInt(adtHyou.gvList.CurrentCell.RowIndex)).Value = ""
+            adtHyou.gvList(8, adtHyou.gvList.CurrentCell.RowIndex).Value = ""
+            adtHyou.gvList(9, adtHyou.gvList.CurrentCell.RowIndex).Value = ""
+            adtHyou.gvList(10, adtHyou.gvList.CurrentCell.RowIndex).Value = ""
+            adtHyou.gvList(11, adtHyou.gvList.CurrentCell.RowIndex).Value = ""
             myMeisai2 = myMeisai2 - 1
 
         End If

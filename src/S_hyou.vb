@@ -75,7 +75,7 @@ Friend Class S_hyou
                 .ClearSelection()
                 'データチェック
                 For i = 0 To .RowCount - 1
-                    If Not .Rows(CInt(i)).IsNewRow Then
+                    If Not .Rows(i).IsNewRow Then
                         For j = 1 To .ColumnCount - 1
                             Select Case j
                                 ' Date, No and quantity must be present and non-zero. Name,
@@ -109,7 +109,7 @@ Friend Class S_hyou
                 DB.Execute("DELETE * FROM [" & myTable & "];")
                 r = DB.OpenRecordset(myTable)
                 For i = 0 To .Rows.Count - 1
-                    If Not .Rows(CInt(i)).IsNewRow Then
+                    If Not .Rows(i).IsNewRow Then
                         r.AddNew()
                         r.Fields("日付").Value = .Item(1, i).Value
                         r.Fields("SEQ_購入者").Value = .Item(2, i).Value
@@ -274,7 +274,7 @@ Friend Class S_hyou
                 'データチェック
                 For i = 0 To .RowCount - 1
                     .ClearSelection()
-                    If Not .Rows(CInt(i)).IsNewRow Then
+                    If Not .Rows(i).IsNewRow Then
                         For j = 1 To .ColumnCount - 1
                             Select Case j
                                 Case 1, 2, 7 '日付、Ｎｏ、購入者数量
@@ -314,7 +314,7 @@ Friend Class S_hyou
 
                 r = DB.OpenRecordset(myTable)
                 For i = 0 To .RowCount - 1
-                    If Not .Rows(CInt(i)).IsNewRow Then
+                    If Not .Rows(i).IsNewRow Then
                         r.AddNew()
                         r.Fields("日付").Value = .Item(1, i).Value
                         r.Fields("SEQ_購入者").Value = .Item(2, i).Value
@@ -422,7 +422,7 @@ Friend Class S_hyou
         p = DB.OpenRecordset("p_総括表")
         With gvList
             For i = 0 To .RowCount - 1
-                If Not .Rows(CInt(i)).IsNewRow Then
+                If Not .Rows(i).IsNewRow Then
                     m += 1
                     p.AddNew()
                     p.Fields("Print SEQ").Value = i '相殺
@@ -561,7 +561,7 @@ Friend Class S_hyou
             .ClearSelection()
             'データチェック
             For i = 0 To .RowCount - 1
-                If Not .Rows(CInt(i)).IsNewRow Then
+                If Not .Rows(i).IsNewRow Then
                     For j = 1 To .ColumnCount - 1
                         Select Case j
                             Case 1, 2, 7 '日付、Ｎｏ、購入者数量
@@ -1347,7 +1347,7 @@ Friend Class S_hyou
             'データチェック
             For i = 0 To .RowCount - 1
                 .ClearSelection()
-                If Not .Rows(CInt(i)).IsNewRow Then
+                If Not .Rows(i).IsNewRow Then
                     For j = 1 To .ColumnCount - 1
                         Select Case j
                             Case 1, 2, 7 '日付、Ｎｏ、購入者数量
@@ -1379,7 +1379,7 @@ Friend Class S_hyou
             DB.Execute("DELETE * FROM [" & myTable & "];")
             r = DB.OpenRecordset(myTable)
             For i = 0 To .RowCount - 1
-                If Not .Rows(CInt(i)).IsNewRow Then
+                If Not .Rows(i).IsNewRow Then
                     r.AddNew()
                     r.Fields("日付").Value = .Item(1, i).Value
                     r.Fields("SEQ_購入者").Value = .Item(2, i).Value

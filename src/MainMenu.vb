@@ -110,6 +110,8 @@ Friend Class MainMenu
         Frm.Show()
     End Sub
 
+    Private closeBoxAsked As Boolean
+
     '目的：フォームの「✕」ボタンを有効化する
     '備考 : フォームの左上の「✕」ボタンをクリックして終了する操作を有効化する
     <Security.Permissions.SecurityPermission(Security.Permissions.SecurityAction.Demand, Flags:=Security.Permissions.SecurityPermissionFlag.UnmanagedCode)> _
@@ -117,6 +119,7 @@ Friend Class MainMenu
 
         Const WM_SYSCOMMAND As Int32 = &H112
         Const SC_CLOSE As Int32 = &HF060
+        Const WM_CLOSE As Int32 = &H10
         If m.Msg = WM_SYSCOMMAND Then
             If (m.WParam.ToInt64() And 65520) = SC_CLOSE Then
                 'フォームの「✕」ボタン押下時に
@@ -124,10 +127,13 @@ Friend Class MainMenu
                 Me.CmdEnd.PerformClick()
                 ' Base processing is skipped, so the close box always goes through the CmdEnd
                 ' confirmation. The low four bits of WParam are masked off, for example 61539 And
-                ' 65520 = SC_CLOSE.
+                ' 65520 = SC_CLOSE. Under Mono the window manager's WM_CLOSE follows at once: it is
+                ' skipped too, until the queue moves on.
+                If Not Me.IsDisposed Then closeBoxAsked = True : Me.BeginInvoke(New MethodInvoker(Sub() closeBoxAsked = False))
                 Exit Sub
             End If
         End If
+        If m.Msg = WM_CLOSE AndAlso closeBoxAsked Then closeBoxAsked = False : Exit Sub
 
         'それ以外は通常通りの動作を実行
         MyBase.WndProc(m)

@@ -1541,10 +1541,13 @@ Partial Friend Class S_Meisai
         End Sub
     End Structure
 
+    Private closeBoxAsked As Boolean
+
     <System.Security.Permissions.SecurityPermission(System.Security.Permissions.SecurityAction.Demand, Flags:=System.Security.Permissions.SecurityPermissionFlag.UnmanagedCode)> _
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         Const WM_SYSCOMMAND As Int32 = &H112
         Const SC_CLOSE As Int32 = &HF060
+        Const WM_CLOSE As Int32 = &H10
         If m.Msg = WM_SYSCOMMAND Then
             ' The low four bits of wParam are used by the system, so they are masked off before
             ' comparing with SC_CLOSE.
@@ -1554,10 +1557,13 @@ Partial Friend Class S_Meisai
                 Me.CmdReturn.PerformClick()
 
                 ' Returning without calling the base handler stops the default close, so the
-                ' confirmation in CmdReturn decides.
+                ' confirmation in CmdReturn decides. Under Mono the window manager's WM_CLOSE
+                ' follows at once: it is skipped too, until the queue moves on.
+                If Not Me.IsDisposed Then closeBoxAsked = True : Me.BeginInvoke(New MethodInvoker(Sub() closeBoxAsked = False))
                 Return
             End If
         End If
+        If m.Msg = WM_CLOSE AndAlso closeBoxAsked Then closeBoxAsked = False : Return
         MyBase.WndProc(m)
     End Sub
 

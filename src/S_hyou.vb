@@ -1306,16 +1306,24 @@ Friend Class S_hyou
         End With
     End Sub
 
+    Private closeBoxAsked As Boolean
+
     ' ユーザーがウィンドウを閉じた場合に処理を行う
     <System.Security.Permissions.SecurityPermission(System.Security.Permissions.SecurityAction.Demand, Flags:=System.Security.Permissions.SecurityPermissionFlag.UnmanagedCode)>
     Protected Overrides Sub WndProc(ByRef m As Message)
         Const WM_SYSCOMMAND As Int32 = &H112
         Const SC_CLOSE As Int32 = &HF060
+        Const WM_CLOSE As Int32 = &H10
         ' Only the upper bits of the system command identify it, so the low four bits are masked
         ' off before comparing with SC_CLOSE. The window's close box is routed through CmdReturn,
         ' so it gets the same confirmation and the same detail-count check as the Return button.
+        ' Under Mono the window manager's WM_CLOSE follows at once: it is skipped too, until the
+        ' queue moves on.
         If m.Msg = WM_SYSCOMMAND AndAlso (m.WParam.ToInt64() And &HFFF0L) = SC_CLOSE Then
             CmdReturn.PerformClick()
+            If Not IsDisposed Then closeBoxAsked = True : BeginInvoke(New MethodInvoker(Sub() closeBoxAsked = False))
+        ElseIf m.Msg = WM_CLOSE AndAlso closeBoxAsked Then
+            closeBoxAsked = False
         Else
             MyBase.WndProc(m)
         End If

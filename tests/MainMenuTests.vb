@@ -31,7 +31,9 @@ Public Class MainMenuTests
                 menu.Show()
                 Dim m As Message = Message.Create(menu.Handle, 274, New IntPtr(61539), IntPtr.Zero)
                 Using answers As New MsgBoxAnswers(MsgBoxResult.No)
+                    ' Mono's window manager close: SC_CLOSE, then WM_CLOSE through the form's close path.
                     GetType(MainMenu).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(menu, {m})
+                    menu.Close()
                     Assert.Equal({"システムを終了します。よろしいですか？"}, answers.Texts)
                 End Using
                 Assert.False(menu.IsDisposed)

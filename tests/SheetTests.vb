@@ -198,6 +198,18 @@ Public Class SheetTests
                     Assert.Equal("明細が追加されているようですので、保存ボタンをクリックしてください。", answers.Texts.Last())
                 End Using
                 Assert.False(sheet.IsDisposed)
+                Using answers As New MsgBoxAnswers(MsgBoxResult.No, MsgBoxResult.No)
+                    Dim wndProc As Reflection.MethodInfo = GetType(S_hyou).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    Dim closeBox As Message = Message.Create(sheet.Handle, 274, New IntPtr(61536), IntPtr.Zero)
+                    ' The close box as Mono's window manager sends it: SC_CLOSE, then WM_CLOSE;
+                    ' then as on Windows: the SC_CLOSE alone, and the queue moves on.
+                    wndProc.Invoke(sheet, {closeBox})
+                    sheet.Close()
+                    wndProc.Invoke(sheet, {closeBox})
+                    Application.DoEvents()
+                    Assert.Equal(2, answers.Texts.Count)
+                End Using
+                Assert.False(sheet.IsDisposed)
                 Using answers As New MsgBoxAnswers(MsgBoxResult.Yes, MsgBoxResult.Ok, MsgBoxResult.Yes)
                     sheet.CmdSave.PerformClick()
                     sheet.CmdReturn.PerformClick()
